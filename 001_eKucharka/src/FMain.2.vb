@@ -97,7 +97,7 @@ Partial Public Class FMain
             For mI = 0 To FGrid.Columns.Count - 1
                 ' This turns a column name such as "rTitle" into "r.Title" so it can be compared,
                 ' ignoring case, with the saved default sort field.
-                Radek = Left(FGrid.Columns.Item(mI).Name, 1) & "." & Right(FGrid.Columns.Item(mI).Name, Len(FGrid.Columns.Item(mI).Name) - 1)
+                Radek = Strings.Left(FGrid.Columns.Item(mI).Name, 1) & "." & Strings.Right(FGrid.Columns.Item(mI).Name, Len(FGrid.Columns.Item(mI).Name) - 1)
                 If LCase(Radek) = LCase(App.DefaultRazeni) Then
                     Pok = FGrid.Columns.Item(mI)
                     If UCase(App.DefaultRazeniSmer) = "ASC" Then

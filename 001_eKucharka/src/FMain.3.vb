@@ -564,7 +564,7 @@ Partial Public Class FMain
             xSouborCelkem = xSouborCelkem & vbCrLf & "<loc>http://www.cookbook-site.example/" & Soubory(i).Name.ToString & "</loc>"
             ' Every entry gets the current date, not the file's time, in the YYYY-MM-DD form the
             ' sitemap protocol uses.
-            xSouborCelkem = xSouborCelkem & vbCrLf & "<lastmod>" & Year(Now) & "-" & DoplnZnak(Month(Now), "0", 2) & "-" & DoplnZnak(Day(Now), "0", 2) & "</lastmod>"
+            xSouborCelkem = xSouborCelkem & vbCrLf & "<lastmod>" & Year(Now) & "-" & DoplnZnak(Month(Now), "0", 2) & "-" & DoplnZnak(DateAndTime.Day(Now), "0", 2) & "</lastmod>"
             xSouborCelkem = xSouborCelkem & vbCrLf & "</sitemap>"
         Next
 

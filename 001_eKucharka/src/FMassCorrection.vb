@@ -66,33 +66,33 @@ Public Class FMassCorrection
             NacteniZemi(FTCountry, False)
             ' The list is filled only for a visible user field. A hidden one keeps its box, label
             ' and list hidden, so it cannot be ticked.
-            If My.Forms.Main.App.UserFieldDefVisible1 Then
+            If Main.App.UserFieldDefVisible1 Then
                 NacteniDefPolozek(FTUserItem1, 1)
             End If
-            FLUserItem1.Visible = My.Forms.Main.App.UserFieldDefVisible1
-            FTUserItem1.Visible = My.Forms.Main.App.UserFieldDefVisible1
-            CheckBox16.Visible = My.Forms.Main.App.UserFieldDefVisible1
-            FLUserItem1.Text = My.Forms.Main.App.UserFieldDefName1 & ":"
+            FLUserItem1.Visible = Main.App.UserFieldDefVisible1
+            FTUserItem1.Visible = Main.App.UserFieldDefVisible1
+            CheckBox16.Visible = Main.App.UserFieldDefVisible1
+            FLUserItem1.Text = Main.App.UserFieldDefName1 & ":"
 
-            If My.Forms.Main.App.UserFieldDefVisible2 Then
+            If Main.App.UserFieldDefVisible2 Then
                 NacteniDefPolozek(FTUserItem2, 2)
             End If
-            FLUserItem2.Visible = My.Forms.Main.App.UserFieldDefVisible2
-            FTUserItem2.Visible = My.Forms.Main.App.UserFieldDefVisible2
-            CheckBox17.Visible = My.Forms.Main.App.UserFieldDefVisible2
-            FLUserItem2.Text = My.Forms.Main.App.UserFieldDefName2 & ":"
+            FLUserItem2.Visible = Main.App.UserFieldDefVisible2
+            FTUserItem2.Visible = Main.App.UserFieldDefVisible2
+            CheckBox17.Visible = Main.App.UserFieldDefVisible2
+            FLUserItem2.Text = Main.App.UserFieldDefName2 & ":"
 
-            If My.Forms.Main.App.UserFieldDefVisible3 Then
+            If Main.App.UserFieldDefVisible3 Then
                 NacteniDefPolozek(FTUserItem3, 3)
             End If
-            FLUserItem3.Visible = My.Forms.Main.App.UserFieldDefVisible3
-            FTUserItem3.Visible = My.Forms.Main.App.UserFieldDefVisible3
-            CheckBox18.Visible = My.Forms.Main.App.UserFieldDefVisible3
-            FLUserItem3.Text = My.Forms.Main.App.UserFieldDefName3 & ":"
+            FLUserItem3.Visible = Main.App.UserFieldDefVisible3
+            FTUserItem3.Visible = Main.App.UserFieldDefVisible3
+            CheckBox18.Visible = Main.App.UserFieldDefVisible3
+            FLUserItem3.Text = Main.App.UserFieldDefName3 & ":"
 
             ' The pack field and its box are shown only in admin mode. Otherwise they stay hidden
             ' and unticked.
-            If My.Forms.Main.App.EKAdmin Then
+            If Main.App.EKAdmin Then
                 Label21.Visible = True
                 FTRecipePack.Visible = True
                 CheckBox22.Visible = True
@@ -102,7 +102,7 @@ Public Class FMassCorrection
         End If
         ' Shows the number of selected recipes. UBound is the last index, so 3 ids give UBound 2
         ' and the label shows 3.
-        FLInfo.Text = Lng("MAC00002") & ": " & UBound(My.Forms.Main.SelectedIds) + 1
+        FLInfo.Text = Lng("MAC00002") & ": " & UBound(Main.SelectedIds) + 1
     End Sub
 
     Private Sub Label12_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label12.Click
@@ -279,7 +279,7 @@ Public Class FMassCorrection
                 ' thread.
                 FI.Refresh()
 
-                FI.FProgress.Maximum = UBound(My.Forms.Main.SelectedIds)
+                FI.FProgress.Maximum = UBound(Main.SelectedIds)
 
                 ' Every clause ends with ", ", so the last one must be stripped before WHERE is
                 ' added.
@@ -288,8 +288,8 @@ Public Class FMassCorrection
                 ' One UPDATE per selected id, so a failing recipe is counted and the loop goes on
                 ' with the rest. With 5 ids, UBound is 4, the loop runs i = 0 to 4 and the
                 ' progress Maximum is 4.
-                For i = 0 To UBound(My.Forms.Main.SelectedIds)
-                    BB = ExecuteSQL(strSql & " WHERE rID='" & My.Forms.Main.SelectedIds(i) & "'", "")
+                For i = 0 To UBound(Main.SelectedIds)
+                    BB = ExecuteSQL(strSql & " WHERE rID='" & Main.SelectedIds(i) & "'", "")
                     ' Any reply other than the exact text "OK" counts as a failure.
                     If BB <> "OK" Then f = f + 1
                     InfoRepainted(i)
@@ -367,9 +367,9 @@ Public Class FMassCorrection
         CheckBox13.CheckState = CheckState.Checked
         CheckBox14.CheckState = CheckState.Checked
         CheckBox15.CheckState = CheckState.Checked
-        If My.Forms.Main.App.UserFieldDefVisible1 Then CheckBox16.CheckState = CheckState.Checked
-        If My.Forms.Main.App.UserFieldDefVisible2 Then CheckBox17.CheckState = CheckState.Checked
-        If My.Forms.Main.App.UserFieldDefVisible3 Then CheckBox18.CheckState = CheckState.Checked
+        If Main.App.UserFieldDefVisible1 Then CheckBox16.CheckState = CheckState.Checked
+        If Main.App.UserFieldDefVisible2 Then CheckBox17.CheckState = CheckState.Checked
+        If Main.App.UserFieldDefVisible3 Then CheckBox18.CheckState = CheckState.Checked
         CheckBox19.CheckState = CheckState.Checked
         CheckBox20.CheckState = CheckState.Checked
     End Sub
@@ -395,9 +395,9 @@ Public Class FMassCorrection
         CheckBox13.CheckState = CheckState.Unchecked
         CheckBox14.CheckState = CheckState.Unchecked
         CheckBox15.CheckState = CheckState.Unchecked
-        If My.Forms.Main.App.UserFieldDefVisible1 Then CheckBox16.CheckState = CheckState.Unchecked
-        If My.Forms.Main.App.UserFieldDefVisible2 Then CheckBox17.CheckState = CheckState.Unchecked
-        If My.Forms.Main.App.UserFieldDefVisible3 Then CheckBox18.CheckState = CheckState.Unchecked
+        If Main.App.UserFieldDefVisible1 Then CheckBox16.CheckState = CheckState.Unchecked
+        If Main.App.UserFieldDefVisible2 Then CheckBox17.CheckState = CheckState.Unchecked
+        If Main.App.UserFieldDefVisible3 Then CheckBox18.CheckState = CheckState.Unchecked
         CheckBox19.CheckState = CheckState.Unchecked
         CheckBox20.CheckState = CheckState.Unchecked
     End Sub

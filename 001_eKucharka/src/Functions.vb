@@ -185,7 +185,7 @@ Err1:
 
 
         ' ekucharka_id 12 20171171
-        BigNum = Left(App.Ekucharka_ID, 12) & Day(Now()) & Month(Now()) & Year(Now()) & Hour(Now()) & Minute(Now()) & Second(Now()) & N1 & 0 & N2 & 0 & N3 & 0 & N4 & 0 & N5
+        BigNum = Left(App.Ekucharka_ID, 12) & DateAndTime.Day(Now()) & Month(Now()) & Year(Now()) & Hour(Now()) & Minute(Now()) & Second(Now()) & N1 & 0 & N2 & 0 & N3 & 0 & N4 & 0 & N5
         GenerCislo = BigNum
 
     End Function

@@ -255,7 +255,7 @@ Module GlobalProcedurs
             Dim r2 As Integer
 
             r2 = CInt(Int(999 * Rnd() + 1))
-            mMac = Day(Now) & Month(Now) & Year(Now) & CStr(Hour(Now)) & Minute(Now) & Second(Now) & CStr(r) & "0" & CStr(r1) & "0" & CStr(r2)
+            mMac = DateAndTime.Day(Now) & Month(Now) & Year(Now) & CStr(Hour(Now)) & Minute(Now) & Second(Now) & CStr(r) & "0" & CStr(r1) & "0" & CStr(r2)
         End Try
         Return mMac
     End Function
@@ -541,7 +541,7 @@ Module GlobalProcedurs
                 App.FirstRun = False
             End If
             If aSettings = "" Or App.Ekucharka_ID = "" Then
-                App.Ekucharka_ID = GetMAC() & GenerCislo() & Year(Now) & DoplnZnak(Month(Now), "0", 2) & DoplnZnak(Day(Now), "0", 2)
+                App.Ekucharka_ID = GetMAC() & GenerCislo() & Year(Now) & DoplnZnak(Month(Now), "0", 2) & DoplnZnak(DateAndTime.Day(Now), "0", 2)
                 UlozNastaveni("eKucharkaID", mNKCode(App.Ekucharka_ID))
                 App.FirstRun = True
             End If
@@ -982,7 +982,7 @@ Module GlobalProcedurs
                 End If
                 If GenerateSiteMaps Then
                     mTmp1 = mTmp1 & vbCrLf & "<url>" & vbCrLf & "<loc>http://www.cookbook-server.example/recipe.php?category=" & aCategory(2, iCounter) & "&amp;idrecipe=" & CashRecipeHtml.Id & "</loc>"
-                    mTmp1 = mTmp1 & vbCrLf & "<lastmod>" & Year(Now()) & "-" & DoplnZnak(Month(Now()), "0", 2) & "-" & DoplnZnak(Day(Now()), "0", 2) & "</lastmod>"
+                    mTmp1 = mTmp1 & vbCrLf & "<lastmod>" & Year(Now()) & "-" & DoplnZnak(Month(Now()), "0", 2) & "-" & DoplnZnak(DateAndTime.Day(Now()), "0", 2) & "</lastmod>"
                     mTmp1 = mTmp1 & vbCrLf & "<changefreq>always</changefreq>"
                     mTmp1 = mTmp1 & vbCrLf & "</url>"
                 End If

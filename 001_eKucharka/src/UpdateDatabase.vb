@@ -214,7 +214,7 @@ Module UpdateDatabase
 
       ' The new installation ID is built from the MAC address, a generated number and the date as
       ' yyyyMMdd. For example, month 3 is padded to "03".
-      App.Ekucharka_ID = GetMAC() & GenerCislo() & Year(Now) & DoplnZnak(Month(Now), "0", 2) & DoplnZnak(Day(Now), "0", 2)
+      App.Ekucharka_ID = GetMAC() & GenerCislo() & Year(Now) & DoplnZnak(Month(Now), "0", 2) & DoplnZnak(DateAndTime.Day(Now), "0", 2)
 
       ' Row counts of the old tables add up to the progress bar maximum.
       mMessage = SelectSQL_Access("SELECT Count(ID) FROM Recepty;", ConnString2)
