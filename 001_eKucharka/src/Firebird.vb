@@ -9,7 +9,8 @@ Module Firebird
     Public myCellCollection As New Collection
     Public myWorkRow As DataRow
     ''' <summary>
-    ''' While Embedded, DataSource, Password and UserID are not put into the connection string.
+    ''' While Embedded, DataSource and Password are not put into the connection string, and UserID
+    ''' only by OpenSQLConnection.
     ''' </summary>
     Public ServerType As FbServerType = FbServerType.Embedded
     Public Database As String = ""
@@ -31,9 +32,12 @@ Module Firebird
                     sb.UserID = UserID
                     sb.Port = 3050
                 End If
+                ' FirebirdClient needs a user name even when embedded.
+                sb.UserID = UserID
                 ' Without pooling, Close ends the physical connection to the database file.
                 sb.Pooling = False
-                sb.Database = DBPath
+                ' The native library takes the path as it stands, so it gets the system's separator.
+                sb.Database = DBPath.Replace("\"c, Path.DirectorySeparatorChar)
                 sb.Charset = CharsetDB
                 sb.ConnectionLifeTime = 30
                 sb.ServerType = ServerType

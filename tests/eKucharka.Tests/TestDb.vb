@@ -1,0 +1,30 @@
+' The program keeps one connection in the Firebird module, so tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' A fresh database for each test, made from data.int, which the build makes from the shipped
+''' 001_eKucharka/db/data.sql and copies here together with eKucharka.ini.
+''' </summary>
+Module TestDb
+    Private mLastDir As String
+
+    ''' <summary>
+    ''' Puts data.dnk (a copy of data.int) and eKucharka.ini into a new temporary folder and points
+    ''' the program at it as Main.PripojeniTabulky does; the next Firebird call opens it. The folder
+    ''' of the previous call is deleted. Returns the folder.
+    ''' </summary>
+    Function NewDatabase() As String
+        Dim mBin = AppDomain.CurrentDomain.BaseDirectory
+        Firebird.CloseSQLConnection()
+        If mLastDir IsNot Nothing Then Directory.Delete(mLastDir, True)
+        mLastDir = Path.Combine(Path.GetTempPath(), "eKucharka.Tests." & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(mLastDir)
+        File.Copy(Path.Combine(mBin, "data.int"), Path.Combine(mLastDir, "data.dnk"))
+        File.Copy(Path.Combine(mBin, "eKucharka.ini"), Path.Combine(mLastDir, "eKucharka.ini"))
+        ' Mono finds the native client through the libfbembed.so link in the current folder.
+        Environment.CurrentDirectory = mBin
+        Main.App.Path = mLastDir
+        Firebird.Database = Main.App.Path & "\data.dnk"
+        Return mLastDir
+    End Function
+End Module
