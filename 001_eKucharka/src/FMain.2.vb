@@ -455,7 +455,7 @@ Partial Public Class FMain
     Private Sub FSeznam_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangedEventArgs)
         ' This forces the first column back to zero width whenever it is resized.
         If e.ColumnIndex = 0 Then
-            FGrid.Columns(0).Width = 0
+            FGrid.Columns(0).Width = FGrid.Columns(0).MinimumWidth
         End If
     End Sub
 

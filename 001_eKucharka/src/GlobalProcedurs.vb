@@ -320,7 +320,7 @@ Module GlobalProcedurs
         Dim sTmp1() As String
         Dim j As Integer
         sTmp1 = Split(SelectSQL("SELECT ValueN FROM Settings WHERE NameN='eWidthCells'"), "|")
-        mSeznam.Columns(0).Width = 0
+        mSeznam.Columns(0).Width = mSeznam.Columns(0).MinimumWidth
         mSeznam.Columns(0).Visible = False
 
         For j = 1 To mSeznam.Columns.Count - 1
