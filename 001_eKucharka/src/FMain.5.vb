@@ -107,7 +107,7 @@ Partial Public Class FMain
         Picture_Loading.Visible = False
     End Sub
 
-    Private Sub FGrid_RowDividerHeightChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs)
+    Private Sub FGrid_RowDividerHeightChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles FGrid.RowDividerHeightChanged
 
     End Sub
 
@@ -145,7 +145,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FFTools_Navigating_____(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs)
+    Private Sub FFTools_Navigating_____(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles FFTools.Navigating
 
         ' 14 is the length of "ekucharkasite:". Any link with that scheme is cancelled and treated
         ' as a command for the tools page instead of a navigation.
@@ -168,6 +168,7 @@ Partial Public Class FMain
 
                 OtherPreviewHtm(1)
                 PreviewHtml(1) = eTemplateStatistic(OtherTemplatePreviewHtml(1))
+                FFTools.DocumentText = PreviewHtml(1)
 
             ElseIf s = "openbmi" Then
 
@@ -340,7 +341,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FGrid_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FGrid_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FGrid.KeyUp
 
     End Sub
 

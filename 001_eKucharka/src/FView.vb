@@ -127,7 +127,14 @@ Public Class FView
     End Sub
 
     Private Sub ButtonTool_Convert_Click(sender As Object, e As EventArgs) Handles ButtonTool_Convert.Click
-        With FHtml.Document
+        ConvertUnitFrom(FHtml)
+    End Sub
+
+    ''' <summary>
+    ''' The unit converter on the words selected in a recipe page; FMain's preview uses it too.
+    ''' </summary>
+    Friend Shared Sub ConvertUnitFrom(ByVal mHtml As WebBrowser)
+        With mHtml.Document
             'copy body for replace procent sign
             Dim ret As Object
 

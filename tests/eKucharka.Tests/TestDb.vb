@@ -3,7 +3,8 @@
 
 ''' <summary>
 ''' A fresh database for each test, made from data.int, which the build makes from the shipped
-''' 001_eKucharka/db/data.sql and copies here together with eKucharka.ini.
+''' 001_eKucharka/db/data.sql and copies here together with eKucharka.ini and the program's folders
+''' of language files, templates and pages.
 ''' </summary>
 Module TestDb
     Private mLastDir As String
@@ -21,6 +22,9 @@ Module TestDb
         Directory.CreateDirectory(mLastDir)
         File.Copy(Path.Combine(mBin, "data.int"), Path.Combine(mLastDir, "data.dnk"))
         File.Copy(Path.Combine(mBin, "eKucharka.ini"), Path.Combine(mLastDir, "eKucharka.ini"))
+        For Each mFolder In {"Language", "Templates", "Html", "Help"}
+            My.Computer.FileSystem.CopyDirectory(Path.Combine(mBin, mFolder), Path.Combine(mLastDir, mFolder))
+        Next
         ' Mono finds the native client through the libfbembed.so link in the current folder.
         Environment.CurrentDirectory = mBin
         Main.App.Path = mLastDir

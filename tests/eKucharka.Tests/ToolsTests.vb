@@ -1,0 +1,84 @@
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports System.Windows.Forms
+
+Public Class ToolsTests
+
+    ''' <summary>Closes each modal window the code opens, as the user would, and notes its type.</summary>
+    Private Function CloseDialogs() As List(Of String)
+        Dim mOpened As New List(Of String)
+        Dim mTimer As New Timer With {.Interval = 50}
+        AddHandler mTimer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                        If f.Modal Then mOpened.Add(f.GetType().Name) : f.Close()
+                                    Next
+                                End Sub
+        mTimer.Start()
+        Return mOpened
+    End Function
+
+    <Fact>
+    Public Sub NastrojeOdkazy_OteviraJejichOkna()
+        TestDb.NewDatabase()
+        InitializeLanguage("czech", 0)
+        Dim f As New FMain
+        Dim mOpened = CloseDialogs()
+        Dim mTools = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Html", "tools.htm"))
+        Dim onNavigating = GetType(WebBrowser).GetMethod("OnNavigating", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each m As Match In Regex.Matches(mTools, "ekucharkasite:\w+")
+            Dim ev As New WebBrowserNavigatingEventArgs(New Uri(m.Value), "")
+            onNavigating.Invoke(f.FFTools, {ev})
+            Assert.True(ev.Cancel)
+        Next
+        Assert.Equal({"FSettings", "FImportPackageRecipes", "FBMI", "FAlcoholTest", "FShoppingList", "FEcka"}, mOpened.ToArray())
+        Assert.Contains("<html", LCase(PreviewHtml(1)))
+    End Sub
+
+    <Fact>
+    Public Sub BMI_ZeZadanychHodnot_APrazdnyVstupOdmitne()
+        Dim f As New FBMI
+        f.Text_PohlaviM.Checked = True
+        f.Text_Vyska.Value = 180
+        f.Text_Hmotnost.Value = 70
+        Assert.Equal(CStr(21.6), f.Label_BMIIndex.Text)
+        Assert.Equal(CStr(64.8) & " - " & CStr(80.7) & " kg", f.Label_Vaha.Text)
+        f.Text_Hmotnost.Value = 0
+        Assert.Equal("....", f.Label_BMIIndex.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AlkoholTest_ZeZadanychHodnot()
+        Dim f As New FAlcoholTest
+        f.Text_TypMetabolismu.Items.AddRange({"a", "b", "c"})
+        f.Text_TypMetabolismu.SelectedIndex = 1
+        f.Text_PohlaviM.Checked = True
+        f.Text_Hmotnost.Value = 80
+        f.Text_Procenta.Value = 4
+        f.Text_MnozstviNapoje.Value = 5
+        Assert.Equal(CStr(0.2941), f.Label_AlkoholuKrvi.Text)
+        Assert.Equal(CStr(1.96), f.Label_PocetHodin.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PrevodJednotek_MeziDvemaJednotkami()
+        TestDb.NewDatabase()
+        Dim f As New FConvertUnit
+        f.FTUnit_initialize.Text = "l"
+        f.Show()
+        f.FTUnit_Event.Text = "dl"
+        f.FTQuantity.Text = "2"
+        Assert.Equal("20", f.FTQuantity_Event.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PrepocetPorci_ZeCtyrNaDve()
+        Dim r As New Recipe With {.BodyCount = 4}
+        r.Ingredients_ = {New Ingredients With {.Quantity = "500"}, New Ingredients With {.Quantity = "špetka"}}
+        ConvertRecipe(r, 2)
+        Assert.Equal("250", r.Ingredients_(0).Quantity)
+        Assert.Equal("špetka", r.Ingredients_(1).Quantity)
+        Assert.Equal(2, r.BodyCount)
+    End Sub
+
+End Class
