@@ -115,6 +115,10 @@ Public Class FActivate
         XFWebForm = Nothing
     End Sub
 
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        Clipboard.SetText(App.Ekucharka_ID)
+    End Sub
+
 #End Region
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -17,6 +17,11 @@ Public Class FGenerateRecipePack
     End Sub
 
 
+    Private Sub Button_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Close.Click
+        Me.Close()
+    End Sub
+
+
     Private Sub Text_IsPublic_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_IsPublic.CheckedChanged
         If Text_IsPublic.Checked Then
             ' Checking resets the date, which through Text_Date_ValueChanged also renames the

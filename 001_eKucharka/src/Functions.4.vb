@@ -165,7 +165,7 @@ Partial Module Functions
         Dim grBitmap As Graphics
 
         If Dir(mPathPicture) <> "" Then
-            mPicture.Image = Image.FromFile(mPathPicture)
+            mPicture.Image = Image.FromFile(mPathPicture.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
             ' AutoSize makes the control take the image's size, so the next lines read the
             ' picture's own dimensions.
@@ -515,7 +515,8 @@ Chyba:
         If mPathFile = "" Then Exit Function
 
         ' Drops everything up to and including each backslash, so "C:\a\b.zip" gives "b.zip". A
-        ' name with no backslash is returned unchanged.
+        ' name with no backslash is returned unchanged. A slash counts as a backslash (Mono's paths).
+        mPathFile = Replace(mPathFile, "/", "\")
         While InStr(mPathFile, "\") <> 0
             mPathFile = Right(mPathFile, Len(mPathFile) - InStr(mPathFile, "\"))
         End While

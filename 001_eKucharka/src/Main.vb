@@ -174,6 +174,9 @@ Module Main
         CreateAdresar(App.Path & "\Pictures\Main")
         CreateAdresar(App.Path & "\Pictures\Author")
         CreateAdresar(App.Path & "\Pictures\Ingredient")
+        CreateAdresar(App.Path & "\Pictures\Procedure")
+        ' In admin mode the pictures live in NK_Pictures, with the same folders.
+        For Each mName In {"", "\Main", "\Author", "\Ingredient", "\Procedure"} : CreateAdresar(App.Path & "\" & App.PicturesPath & mName) : Next
         CreateAdresar(App.Path & "\Temp")
         CreateAdresar(App.Path & "\Temp\Tmp1")
         CreateAdresar(App.Path & "\Temp\Tmp2")
@@ -274,6 +277,8 @@ Module Main
                 End If
             End If
         Else    'EKAdmin
+            ' The admin database has the schema of data.dnk and is made from data.int the same way.
+            If Not File.Exists(App.Path & "\NK_data.dnk") Then File.Copy(App.Path & "\data.int", App.Path & "\NK_data.dnk")
             Firebird.Database = App.Path & "\NK_data.dnk"
             Firebird.OpenSQLConnection("")
         End If
@@ -351,6 +356,7 @@ Module Main
                 End If
             Else
                 MsgBox(Lng("IMR00143") & "." & vbCrLf & vbCrLf & Lng("IMR00145") & ": " & WWWAddressEK, MsgBoxStyle.Information, Lng("GLO00015"))
+                FActivate.ShowDialog()
             End If
         End If
 
