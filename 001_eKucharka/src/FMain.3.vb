@@ -14,7 +14,7 @@ Partial Public Class FMain
 
 #Region "Události"
 
-    Private Sub FGrid_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub FGrid_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGrid.CellValueChanged
 
         ' Each call rescans every row, so toggling many check cells in a loop costs rows times
         ' rows unless this flag is set.
@@ -43,7 +43,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FGrid_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub FGrid_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles FGrid.ColumnHeaderMouseClick
 
         ' Any state other than Ascending, including no sort at all, is stored as DESC.
         If FGrid.SortOrder = Windows.Forms.SortOrder.Ascending Then
@@ -61,7 +61,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FGrid_ColumnWidthChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+    Private Sub FGrid_ColumnWidthChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles FGrid.ColumnWidthChanged
         Dim i As Integer
 
         'nemůže se volat při spuštění !!!
@@ -75,7 +75,7 @@ Partial Public Class FMain
         Next
     End Sub
 
-    Private Sub FGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FGrid.KeyDown
 
         Dim gRowColIndex(1) As Integer
 
@@ -160,7 +160,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FGrid_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FGrid_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FGrid.MouseClick
 
         Dim mTmp As String
 
@@ -171,7 +171,7 @@ Partial Public Class FMain
                 ' Appending "" turns an empty cell into "", and doubled apostrophes keep the ID
                 ' inside the SQL quotes.
                 mTmp = SelectSQL("SELECT rFavourite FROM Recipe WHERE rID='" & Replace(FGrid.Item(0, mGridRowIndex).Value & "", "'", "''") & "'")
-                If mTmp = "True" Then
+                If mCBool(mTmp) Then
                     ' The image list order is relied on: 0 and 1 for the error flag off and on, 2
                     ' and 3 for favourite off and on.
                     FMGFavourite.Image = FMenuIcons.Images.Item(3)
@@ -207,7 +207,7 @@ Partial Public Class FMain
                 End Select
 
                 mTmp = SelectSQL("SELECT rIsErrorRecipe FROM Recipe WHERE rID='" & Replace(FGrid.Item(0, mGridRowIndex).Value & "", "'", "''") & "'")
-                If mTmp = "True" Then
+                If mCBool(mTmp) Then
                     FMGError.Image = FMenuIcons.Images.Item(1)
                     FMGError.Text = Lng("MAI00140")
                 Else
@@ -225,7 +225,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FGrid_RowHeightChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs)
+    Private Sub FGrid_RowHeightChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles FGrid.RowHeightChanged
 
         If Main.NoAutoChange Then Exit Sub
 
@@ -444,7 +444,7 @@ Partial Public Class FMain
         FHtmW.Navigate("http://www.cookbook-site.example")
     End Sub
 
-    Private Sub Button2_Click_3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click_3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         nkExportContent("NKucharka-obsahAllName.txt", "Order by rName", True, True)
         nkExportContent("NKucharka-obsahAllRating.txt", "Order by rRating DESC, rName ASC", True, False)
@@ -543,7 +543,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
 
         Dim lofNKucharka As System.IO.DirectoryInfo

@@ -21,8 +21,8 @@ Partial Public Class FMain
             If Not FGrid.Item(0, mGridRowIndex).Value = "" Then
                 Dim sRes As String = SelectSQL("Select rFavourite FROM Recipe WHERE rID=" & SaveField(FGrid.Item(0, mGridRowIndex).Value, 0))
 
-                ' Any result other than "True", including an empty one, turns the favourite on.
-                If sRes = "True" Then
+                ' Any result other than "1" or "True", including an empty one, turns the favourite on.
+                If mCBool(sRes) Then
                     sRes = ExecuteSQL("UPDATE Recipe SET rFavourite=0 WHERE rID=" & SaveField(FGrid.Item(0, mGridRowIndex).Value, 0), "")
                 Else
                     sRes = ExecuteSQL("UPDATE Recipe SET rFavourite=1 WHERE rID=" & SaveField(FGrid.Item(0, mGridRowIndex).Value, 0), "")
@@ -108,28 +108,28 @@ Partial Public Class FMain
         End If
     End Sub
 
-    Private Sub ToolStripButton12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox21.Click
         FHtmW.Navigate(FMWAdres.Text)
     End Sub
 
-    Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox19.Click
         FMWAdres.Text = "http://www.recipes.example"
         FHtmW.Navigate(FMWAdres.Text)
     End Sub
 
-    Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox18.Click
         FHtmW.Stop()
     End Sub
 
-    Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox17.Click
         FHtmW.Refresh()
     End Sub
 
-    Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox16.Click
         FHtmW.GoForward()
     End Sub
 
-    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox15.Click
         FHtmW.GoBack()
     End Sub
 
@@ -390,6 +390,7 @@ Partial Public Class FMain
                 ' Passing Me makes this form the owner of the dialog.
                 .ShowDialog(Me)
             End With
+            ReloadedRowGrid(mGridRowIndex)
         Else
             MsgBox(Lng("MAC00003") & "!" & vbNewLine & Lng("MAC00004") & ".", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, Lng("MAC00001"))
         End If
@@ -456,7 +457,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FGrid_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FGrid_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FGrid.SelectionChanged
         ' Stopping before starting restarts the interval, so a burst of selection changes fires
         ' the timer once, one interval after the last change.
         FTView.Stop()
@@ -489,7 +490,11 @@ Partial Public Class FMain
     End Sub
 
     Private Sub FBZakSurNastaveni_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles FBZakSurNastaveni.LinkClicked
-
+        ' Words as in the search box (SplitSearch); Storno or an empty answer keeps the list.
+        Dim mText As String = InputBox(Lng("SER00004") & ":", FCZakSuroviny.Text, App.ZakazaneSuroviny)
+        If mText = "" Then Exit Sub
+        App.ZakazaneSuroviny = mText
+        NodeSelect(True, True)
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click

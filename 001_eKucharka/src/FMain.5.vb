@@ -4,7 +4,7 @@ Imports System.Drawing.Printing
 Partial Public Class FMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub FTUpdate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTUpdate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTUpdate.Tick
 
         Dim RecipeRID As Integer
 
@@ -68,6 +68,7 @@ Partial Public Class FMain
             ' The calendar and auto-activation steps run once, even when the online checks are
             ' skipped.
             CallendarTry()
+            ShowCallendarReminder()
 
             AutoActivate(False)
 
@@ -615,16 +616,16 @@ Partial Public Class FMain
     End Sub
 
     ''' <summary>
-    ''' This handler belongs to PictureBox12 itself and opens the calendar. It is unrelated to
-    ''' PictureBox12_Click above.
+    ''' This handler belongs to PictureBox12 and its caption Label4 and opens the calendar. It is
+    ''' unrelated to PictureBox12_Click above.
     ''' </summary>
-    Private Sub PictureBox12_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox12.Click
+    Private Sub PictureBox12_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox12.Click, Label4.Click
 
         FCallendar.ShowDialog()
 
     End Sub
 
-    Private Sub PictureBox12_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox12.MouseEnter
+    Private Sub PictureBox12_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox12.MouseEnter, Label4.MouseEnter
         PictureBox12.Image = Pict_MainMenu.Images.Item(5)
         Label4.ForeColor = Color.LemonChiffon
     End Sub

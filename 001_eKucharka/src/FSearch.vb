@@ -165,11 +165,11 @@ Public Class FSearch
         End If
 
         If FTUserItem2.Text <> "" Then
-            Query = Query & "(A.rUserItem2_ID = " & SaveField(mConvertUserFieldToInt(FTUserItem2.Text, 1), 1) & ") AND "
+            Query = Query & "(A.rUserItem2_ID = " & SaveField(mConvertUserFieldToInt(FTUserItem2.Text, 2), 1) & ") AND "
         End If
 
         If FTUserItem3.Text <> "" Then
-            Query = Query & "(A.rUserItem3_ID = " & SaveField(mConvertUserFieldToInt(FTUserItem3.Text, 1), 1) & ") AND "
+            Query = Query & "(A.rUserItem3_ID = " & SaveField(mConvertUserFieldToInt(FTUserItem3.Text, 3), 1) & ") AND "
         End If
 
         ' On every three-state box, Indeterminate means "do not filter". Checked and Unchecked
@@ -359,7 +359,7 @@ Public Class FSearch
         Tim.Enabled = True
     End Sub
 
-    Private Sub FTUserItem3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FTUserItem2.LostFocus
+    Private Sub FTUserItem3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FTUserItem3.LostFocus
         Tim.Enabled = True
     End Sub
 

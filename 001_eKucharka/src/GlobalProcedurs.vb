@@ -559,6 +559,7 @@ Module GlobalProcedurs
             App.OmezeniIsBio = mCBool(NactiNastaveni("eOmezeniIsBio", "0"))
             App.OmezeniSelf = mCBool(NactiNastaveni("eOmezeniSelf", "0"))
             App.OmezeniIsPicture = mCBool(NactiNastaveni("eOmezeniIsPicture", "0"))
+            App.ZakazaneSuroviny = NactiNastaveni("eZakazaneSuroviny", "")
 
             App.UserFieldDefName1 = NactiNastaveni("eUserFieldDefName1", "")
             App.UserFieldDefName2 = NactiNastaveni("eUserFieldDefName2", "")
@@ -693,6 +694,7 @@ Module GlobalProcedurs
             UlozNastaveni("eOmezeniIsBio", CStr(App.OmezeniIsBio))
             UlozNastaveni("eOmezeniSelf", CStr(App.OmezeniSelf))
             UlozNastaveni("eOmezeniIsPicture", CStr(App.OmezeniIsPicture))
+            UlozNastaveni("eZakazaneSuroviny", App.ZakazaneSuroviny)
 
             UlozNastaveni("eHeightSplit", CStr(mForm.FSplitH.SplitterDistance))
             UlozNastaveni("eWidthSplit", CStr(mForm.FSplitV.SplitterDistance))
@@ -1204,6 +1206,7 @@ Module GlobalProcedurs
 
             End If
         Next iCounter1
+        If mOldVyber(1) <> "" Then mStrom.Nodes.Item("Category0").Nodes.Item("Category" & mOldVyber(1)).Tag = "A.rCategory_ID in (" & RemoveLastSeparator(mOldVyber(0), ", ") & ")"
 
         'Přidání hodnocení
         mStrom.Nodes.Add("Rating0", Lng("MAI00114"), 2, 2)
@@ -1320,7 +1323,7 @@ Module GlobalProcedurs
         Else
             If BasicConstraints <> "" Then mOmezeni = BasicConstraints
         End If
-        If App.OmezeniNoIngredients And App.ZakazaneSuroviny <> "" Then App.ZakazaneSurovinySQL = "NOT (" & SplitSearch(App.ZakazaneSuroviny, "I.rCaption", True) & ")"
+        If App.OmezeniNoIngredients And App.ZakazaneSuroviny <> "" Then App.ZakazaneSurovinySQL = "NOT EXISTS (SELECT 1 FROM Ingredients I WHERE I.rRecipe_ID = A.rID AND (" & SplitSearch(App.ZakazaneSuroviny, "I.rCaption", True) & "))"
         If App.QuickOmezeni2 <> "" Then
             mFMain.ActivateSearch(True, mTextBox)
         Else
@@ -1834,17 +1837,20 @@ Module GlobalProcedurs
 
         With My.Forms.FAddShoppingList.FGridIngredients
             .Rows.Clear()
+            My.Forms.FAddShoppingList.Text_Filter.Items.Clear()
+            My.Forms.FAddShoppingList.Text_Filter.Items.Add("-" & LCase(Lng("SHL00032")) & "-")
             aRecipeRowCounter = .RowCount
             If mIDs IsNot Nothing Then
                 For iCounter3 = 0 To UBound(mIDs)
                     aRecipes = SelectSQLArrayExpanded("SELECT rName, rBodyCount, rNoConversion, rUnit FROM Recipe WHERE rId = '" & Replace(mIDs(iCounter3), "'", "''") & "'")
                     If aRecipes(2, 0) = "True" Then aRecipes(1, 0) = "-"
+                    If Not My.Forms.FAddShoppingList.Text_Filter.Items.Contains(aRecipes(0, 0)) Then My.Forms.FAddShoppingList.Text_Filter.Items.Add(aRecipes(0, 0))
                     aIngredients = SelectSQLArrayExpanded("SELECT rID, rQuantity, rUnit, rCaption FROM Ingredients WHERE rIsTitle = 0 AND rRecipe_ID = '" & Replace(mIDs(iCounter3), "'", "''") & "'")
                     For iCounter1 = 0 To UBound(aIngredients, 2)
                         If aIngredients(0, iCounter1) <> "" Then
                             .Rows.Add()
-                            .Item(0, aRecipeRowCounter).Value = mIDs(iCounter3)
-                            .Item(1, aRecipeRowCounter).Value = aIngredients(0, iCounter1)
+                            .Item(1, aRecipeRowCounter).Value = mIDs(iCounter3)
+                            .Item(0, aRecipeRowCounter).Value = aIngredients(0, iCounter1)
                             .Item(2, aRecipeRowCounter).Value = True
                             If aIngredients(1, iCounter1) <> "0,00" Then
                                 .Item(3, aRecipeRowCounter).Value = RemoveNullDecimal(aIngredients(1, iCounter1))
@@ -1870,6 +1876,7 @@ Module GlobalProcedurs
                     End If
                 Next
             End If
+            My.Forms.FAddShoppingList.Text_Filter.SelectedIndex = 0
         End With
         My.Forms.FAddShoppingList.ShowDialog()
     End Sub

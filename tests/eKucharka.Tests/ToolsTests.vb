@@ -3,11 +3,17 @@ Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 
 Public Class ToolsTests
+    Implements IDisposable
+
+    Private mTimer As New Timer With {.Interval = 50}
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+    End Sub
 
     ''' <summary>Closes each modal window the code opens, as the user would, and notes its type.</summary>
     Private Function CloseDialogs() As List(Of String)
         Dim mOpened As New List(Of String)
-        Dim mTimer As New Timer With {.Interval = 50}
         AddHandler mTimer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                         If f.Modal Then mOpened.Add(f.GetType().Name) : f.Close()
@@ -79,6 +85,21 @@ Public Class ToolsTests
         Assert.Equal("250", r.Ingredients_(0).Quantity)
         Assert.Equal("špetka", r.Ingredients_(1).Quantity)
         Assert.Equal(2, r.BodyCount)
+    End Sub
+
+    <Fact>
+    Public Sub CelyRecept_OteviraNahledZeSablony()
+        TestDb.NewDatabase()
+        AuxiliaryFunction.ExecuteSQL("INSERT INTO Recipe (rID, rName, rProcedure, rBodyCount) VALUES ('R1', 'Bramboračka', 'Uvařit.', 4)")
+        App.Language = "czech"
+        GetSettingsApp()
+        Dim f As New FMain
+        f.FGrid.Rows.Add("R1", False, "", "Bramboračka")
+        f.FGrid.CurrentCell = f.FGrid.Rows(0).Cells(3)
+        Dim mOpened = CloseDialogs()
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ButtonTool_FullView, {EventArgs.Empty})
+        Assert.Equal({"FView"}, mOpened.ToArray())
+        Assert.Contains("Bramboračka", PreviewHtml(2))
     End Sub
 
 End Class
