@@ -56,6 +56,8 @@ Partial Class FSettings
     Friend WithEvents Text_SablonaJidelnicek As System.Windows.Forms.ComboBox
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Button_Preview As System.Windows.Forms.Button
     Friend WithEvents Text_JidelnicekDenni As System.Windows.Forms.ComboBox
     Friend WithEvents Label25 As System.Windows.Forms.Label
     Friend WithEvents Check_ValidateDuplicity As System.Windows.Forms.CheckBox

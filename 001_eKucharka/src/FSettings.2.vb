@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class FSettings
     Inherits System.Windows.Forms.Form
 
-    Private Sub FSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Me.Text = "_Nastaveni" Then
             LokalForm(Me)
             Me.Label4.Text = App.Ekucharka_ID
@@ -195,7 +195,7 @@ Partial Public Class FSettings
         If Me.Text_JidelnicekDenni.Text = "" Then Me.Text_JidelnicekDenni.SelectedIndex = 0
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Preview.Click
         Dim nID As String
         Dim htmlText As String
         ' The preview looks in the folder of the language already applied (App.Language), not the

@@ -39,9 +39,8 @@ Partial Public Class FSettings
 
     Private Sub TreeView_UserFields_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView_UserFields.AfterLabelEdit
 
-        ' The node name holds the rID after a one-character prefix. Right drops that first
-        ' character, so a five-character name keeps its last four.
-        ExecuteSQL("UPDATE UserFields SET rName = " & SaveField(e.Label, 0) & " WHERE rID = " & Microsoft.VisualBasic.Right(e.Node.Name, Len(e.Node.Name) - 1), "")
+        ' The node name is the rID (LoadTreeviewUserFields builds the tree without a key prefix).
+        ExecuteSQL("UPDATE UserFields SET rName = " & SaveField(e.Label, 0) & " WHERE rID = " & e.Node.Name, "")
 
 
     End Sub
@@ -254,7 +253,7 @@ Partial Public Class FSettings
 
     End Sub
 
-    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         FMain.FFTools.Visible = False
         FMain.FHtmW.Navigate("http://www.cookbook-forum.example/forum/ucp.php?mode=register")
         FMain.FTabsMain.SelectedIndex = 1

@@ -5,7 +5,7 @@ Partial Public Class FSettings
     ''' Clears picture names in Recipe and Ingredients whose files are missing from the Main, Author
     ''' and Ingredient folders. It then links or deletes image files no row refers to.
     ''' </summary>
-    Private Sub LinkLabel7_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel7.LinkClicked
+    Friend Sub LinkLabel7_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel7.LinkClicked
         'Check non existing pictures
         Dim vQl As Integer
         Dim mNonPictureRecipiesIDRecepisAuthor(,) As String
@@ -356,6 +356,13 @@ Partial Public Class FSettings
     End Sub
 
     Private Sub LinkLabel11_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel11.LinkClicked
-
+        Dim mOutput As String = ""
+        If MsgBox(Lng("SET00065") & "." & vbCrLf & Lng("SET00073") & "?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Lng("GLO00007")) = MsgBoxResult.Yes Then
+            If mRepairDatabase(mOutput) Then
+                MsgBox(Lng("SET00072") & "." & vbCrLf & mOutput, MsgBoxStyle.Information, Lng("ERR00015"))
+            Else
+                MsgBox(Lng("ERR00026") & "!" & vbCrLf & Lng("ERR00027") & "." & vbCrLf & vbCrLf & mOutput, MsgBoxStyle.Critical, Lng("ERR00011"))
+            End If
+        End If
     End Sub
 End Class

@@ -36,6 +36,7 @@ Partial Class FSettings
         Me.Combo_Language = New System.Windows.Forms.ComboBox
         Me.Label26 = New System.Windows.Forms.Label
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
+        Me.LinkLabel3 = New System.Windows.Forms.LinkLabel
         Me.Label4 = New System.Windows.Forms.Label
         Me.Text_Name = New System.Windows.Forms.TextBox
         Me.Label3 = New System.Windows.Forms.Label
@@ -90,6 +91,7 @@ Partial Class FSettings
         Me.Text_SablonaTisk = New System.Windows.Forms.ComboBox
         Me.Text_SablonaDetail = New System.Windows.Forms.ComboBox
         Me.Text_SablonaNahled = New System.Windows.Forms.ComboBox
+        Me.Button_Preview = New System.Windows.Forms.Button
         Me.Label14 = New System.Windows.Forms.Label
         Me.TabPage3 = New System.Windows.Forms.TabPage
         Me.Button_Down = New System.Windows.Forms.Button
@@ -201,6 +203,7 @@ Partial Class FSettings
         Me.TabPage2.Controls.Add(Me.Combo_Language)
         Me.TabPage2.Controls.Add(Me.Label26)
         Me.TabPage2.Controls.Add(Me.LinkLabel1)
+        Me.TabPage2.Controls.Add(Me.LinkLabel3)
         Me.TabPage2.Controls.Add(Me.Label4)
         Me.TabPage2.Controls.Add(Me.Text_Name)
         Me.TabPage2.Controls.Add(Me.Label3)
@@ -284,6 +287,18 @@ Partial Class FSettings
         Me.LinkLabel1.TabStop = True
         Me.LinkLabel1.Tag = "SET00051"
         Me.LinkLabel1.Text = "_Zkopírovat identifikační číslo"
+        '
+        'LinkLabel3
+        '
+        Me.LinkLabel3.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.92!)
+        Me.LinkLabel3.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
+        Me.LinkLabel3.Location = New System.Drawing.Point(49, 93)
+        Me.LinkLabel3.Name = "LinkLabel3"
+        Me.LinkLabel3.Size = New System.Drawing.Size(261, 19)
+        Me.LinkLabel3.TabIndex = 12
+        Me.LinkLabel3.TabStop = True
+        Me.LinkLabel3.Tag = "SET00104"
+        Me.LinkLabel3.Text = "_Registrace do diskusního fóra"
         '
         'Label4
         '
@@ -424,6 +439,7 @@ Partial Class FSettings
         'Text_SMTPPort
         '
         Me.Text_SMTPPort.Location = New System.Drawing.Point(209, 110)
+        Me.Text_SMTPPort.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.Text_SMTPPort.Name = "Text_SMTPPort"
         Me.Text_SMTPPort.Size = New System.Drawing.Size(62, 20)
         Me.Text_SMTPPort.TabIndex = 30
@@ -724,6 +740,7 @@ Partial Class FSettings
         Me.TabPage4.Controls.Add(Me.Text_SablonaDetail)
         Me.TabPage4.Controls.Add(Me.Text_SablonaNahled)
         Me.TabPage4.Controls.Add(Me.Label14)
+        Me.TabPage4.Controls.Add(Me.Button_Preview)
         Me.TabPage4.Location = New System.Drawing.Point(4, 40)
         Me.TabPage4.Name = "TabPage4"
         Me.TabPage4.Size = New System.Drawing.Size(596, 298)
@@ -869,6 +886,16 @@ Partial Class FSettings
         Me.Text_SablonaNahled.Size = New System.Drawing.Size(326, 21)
         Me.Text_SablonaNahled.TabIndex = 30
         '
+        'Button_Preview
+        '
+        Me.Button_Preview.Location = New System.Drawing.Point(467, 215)
+        Me.Button_Preview.Name = "Button_Preview"
+        Me.Button_Preview.Size = New System.Drawing.Size(75, 23)
+        Me.Button_Preview.TabIndex = 14
+        Me.Button_Preview.Tag = "EDR00067"
+        Me.Button_Preview.Text = "_Náhled"
+        Me.Button_Preview.UseVisualStyleBackColor = True
+        '
         'Label14
         '
         Me.Label14.AutoSize = True
@@ -975,6 +1002,7 @@ Partial Class FSettings
         '
         Me.TreeView_UserFields.ImageIndex = 0
         Me.TreeView_UserFields.ImageList = Me.ImageList_UserFields
+        Me.TreeView_UserFields.LabelEdit = True
         Me.TreeView_UserFields.Location = New System.Drawing.Point(17, 66)
         Me.TreeView_UserFields.Name = "TreeView_UserFields"
         Me.TreeView_UserFields.SelectedImageIndex = 0

@@ -81,7 +81,7 @@ Partial Public Class FSettings
     ''' and is created if it does not exist yet. The menu that gets rebuilt belongs to that default
     ''' instance, which is the main window only if the main window is that instance.
     ''' </summary>
-    Private Sub FSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click
         GlobalProcedurs.LoadingFavouritMenu(My.Forms.FMain.FMenuFavourite)
     End Sub
 End Class

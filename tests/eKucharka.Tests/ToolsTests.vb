@@ -26,6 +26,7 @@ Public Class ToolsTests
     <Fact>
     Public Sub NastrojeOdkazy_OteviraJejichOkna()
         TestDb.NewDatabase()
+        App.Language = "czech"
         InitializeLanguage("czech", 0)
         Dim f As New FMain
         Dim mOpened = CloseDialogs()
@@ -99,7 +100,7 @@ Public Class ToolsTests
         Dim mOpened = CloseDialogs()
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ButtonTool_FullView, {EventArgs.Empty})
         Assert.Equal({"FView"}, mOpened.ToArray())
-        Assert.Contains("Bramboračka", PreviewHtml(2))
+        Assert.Contains("<h1>Brambora&#269;ka</h1>", PreviewHtml(2))
     End Sub
 
 End Class
