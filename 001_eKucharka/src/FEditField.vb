@@ -1,4 +1,3 @@
-Imports FirebirdSql.Data.FirebirdClient
 
 Public Class FEditField
 
@@ -53,13 +52,4 @@ Public Class FEditField
         Me.Close()
     End Sub
 
-    Private Function mParamSQL(ByVal mSQLText As String, ByVal ParamArray mValues() As Object) As Object
-        If Not Firebird.OpenSQLConnection() Then Return Nothing
-        Using myCommand As New FbCommand(mSQLText, Firebird.myConnection)
-            For i As Integer = 0 To UBound(mValues)
-                myCommand.Parameters.AddWithValue("@p" & i, mValues(i))
-            Next
-            Return myCommand.ExecuteScalar()
-        End Using
-    End Function
 End Class

@@ -151,7 +151,7 @@ Partial Module Functions
     ''' <summary>
     ''' Provede SQL s parametry @p0, @p1, ... a vrátí první hodnotu výsledku (Nothing při chybě).
     ''' </summary>
-    Private Function mParamSQL(ByVal mSQLText As String, ByVal ParamArray mValues() As Object) As Object
+    Friend Function mParamSQL(ByVal mSQLText As String, ByVal ParamArray mValues() As Object) As Object
         Try
             If Not Firebird.OpenSQLConnection() Then Return Nothing
             Using myCommand As New FbCommand(mSQLText, Firebird.myConnection)
