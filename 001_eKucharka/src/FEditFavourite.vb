@@ -1,4 +1,3 @@
-
 Public Class FEditFavourite
 
     Private Sub FEditFavourite_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

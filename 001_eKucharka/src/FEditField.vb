@@ -1,4 +1,3 @@
-
 Public Class FEditField
 
     Private Sub FEditField_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
