@@ -256,6 +256,20 @@ Public Class FAddShoppingList
         FGridIngredients.Item(3, FGridIngredients.RowCount - 1).Selected = True
     End Sub
 
+    Private Sub ToolBar_Convert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_Convert.Click
+        ' The unit converter gets the current row's quantity and unit, as FView's
+        ' ButtonTool_Convert gives it the selected text.
+        If Functions.mIndexCellGrid(FGridIngredients) = True Then
+            With FConvertUnit
+                .FTUnit.SelectedIndex = -1
+                .FTUnit_initialize.Text = Functions.IsUnitConvert(FGridIngredients.Item(4, mGridRowIndex).Value & "")
+                .FTUnit.Text = .FTUnit_initialize.Text
+                .FTQuantity.Text = FGridIngredients.Item(3, mGridRowIndex).Value & ""
+                .ShowDialog()
+            End With
+        End If
+    End Sub
+
     Private Function IsValidate() As Boolean
         Dim mRecTemp() As String
         Const mSQLCommand As String = "SELECT rID FROM ShoppingListRows WHERE rParent_ID = "

@@ -152,6 +152,18 @@ EndS:
     Private Sub ToolBar_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_Edit.Click
         GridEditItem()
     End Sub
+    Private Sub ToolBar_Convert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_Convert.Click
+        ' The unit converter gets the current row's quantity and unit, as FView's
+        ' ButtonTool_Convert gives it the selected text.
+        If mIndexCellGrid(Me.FGridIngredients) = False Then Exit Sub
+        With FConvertUnit
+            .FTUnit.SelectedIndex = -1
+            .FTUnit_initialize.Text = IsUnitConvert(Me.FGridIngredients.Item(4, mGridRowIndex).Value & "")
+            .FTUnit.Text = .FTUnit_initialize.Text
+            .FTQuantity.Text = Me.FGridIngredients.Item(3, mGridRowIndex).Value & ""
+            .ShowDialog()
+        End With
+    End Sub
     Public Sub GridEditItem()
         ' mGridRowIndex is read only after mIndexCellGrid returns True.
         If mIndexCellGrid(Me.FGridIngredients) = False Then Exit Sub
@@ -192,9 +204,10 @@ EndS:
     Private Sub ToolBar_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_Delete.Click
         DeleteOneRow()
     End Sub
-    Private Sub FGridIngredients_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGridIngredients.CellValidated
-        ' This runs for every validated cell. SaveChangesRow writes only if a value changed since
-        ' the last save, so moving through cells without editing sends no SQL.
+    Private Sub FGridIngredients_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGridIngredients.CellValidated, FGridIngredients.CellEndEdit
+        ' This runs for every validated cell, and again when an edit ends, because Mono validates
+        ' a cell before it commits the edited value. SaveChangesRow writes only if a value changed
+        ' since the last save, so moving through cells without editing sends no SQL.
         SaveChangesRow(e.RowIndex)
     End Sub
     Private Sub FGridIngredients_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles FGridIngredients.CellValidating

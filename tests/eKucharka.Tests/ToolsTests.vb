@@ -94,6 +94,7 @@ Public Class ToolsTests
         AuxiliaryFunction.ExecuteSQL("INSERT INTO Recipe (rID, rName, rProcedure, rBodyCount) VALUES ('R1', 'Bramboračka', 'Uvařit.', 4)")
         App.Language = "czech"
         GetSettingsApp()
+        CashRecipeHtml = New Recipe
         Dim f As New FMain
         f.FGrid.Rows.Add("R1", False, "", "Bramboračka")
         f.FGrid.CurrentCell = f.FGrid.Rows(0).Cells(3)
