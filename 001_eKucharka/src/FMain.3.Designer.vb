@@ -297,14 +297,14 @@ Partial Class FMain
         Me.FTInfo.Cursor = System.Windows.Forms.Cursors.Hand
         Me.FTInfo.ForeColor = System.Drawing.Color.White
         Me.FTInfo.Location = New System.Drawing.Point(450, 11)
-        Me.FTInfo.Size = New System.Drawing.Size(520, 13)
+        Me.FTInfo.Size = New System.Drawing.Size(520, 16)
         Me.PictureBox13.Location = New System.Drawing.Point(430, 32)
         Me.PictureBox13.Size = New System.Drawing.Size(16, 16)
         Me.PictureBox14.Location = New System.Drawing.Point(450, 32)
         Me.PictureBox14.Size = New System.Drawing.Size(16, 16)
         Me.Label5.ForeColor = System.Drawing.Color.White
         Me.Label5.Location = New System.Drawing.Point(470, 33)
-        Me.Label5.Size = New System.Drawing.Size(200, 13)
+        Me.Label5.Size = New System.Drawing.Size(200, 16)
         '
         'About (Button8) and help (Button9)
         '
@@ -920,6 +920,7 @@ Partial Class FMain
         Me.Picture_Loading.Image = CType(resources.GetObject("Picture_Loading.Image"), System.Drawing.Image)
         Me.Picture_Loading.Location = New System.Drawing.Point(5, 526)
         Me.Picture_Loading.Size = New System.Drawing.Size(220, 19)
+        Me.Picture_Loading.Visible = False
         '
         'TabPage4: help
         '

@@ -69,8 +69,6 @@ Partial Public Class FMain
     ''' CashRecipeImportHtml, volby panelu importu a značky převzatých položek.
     ''' </summary>
     Public Sub ClearRecipeImportFMain()
-        CashRecipeImportHtml = New Recipe
-
         FTCategory.SelectedIndex = -1
         FTRates.SelectedIndex = -1
         FTDifficulty.SelectedIndex = -1
@@ -81,6 +79,8 @@ Partial Public Class FMain
         FTUserItem2.SelectedIndex = -1
         FTUserItem3.SelectedIndex = -1
         FTIsBio.Checked = False
+        ' Až po volbách: jejich události by do vyprázdněného importu zapsaly prázdné hodnoty (-1, "0").
+        CashRecipeImportHtml = New Recipe
 
         PictureBox24.Visible = False
         PictureBox25.Visible = False
