@@ -15,7 +15,9 @@ file under web/recipepack/.
 
 The licence server always refuses (403, no body): the activation for an EK-ID
 (www.vendor.example/ecb_autoactivation.php, AutoActivate) and the server time
-(www.cookbook-server.example/servertime.php, CheckDate). Anything else is 404.
+(www.cookbook-server.example/servertime.php, CheckDate). The admin pack generator's announcements
+(www.recipe-portal.example/ek_recpack.php and nk_loadxml.php, SendHttp) are answered "OK" and
+logged. Anything else is 404.
 
 Usage: python3 stubs/webserver.py [port]     (default 8080, listens on 127.0.0.1)
 """
@@ -35,6 +37,10 @@ REFUSED = {
     ("www.vendor.example", "/ecb_autoactivation.php"),
     ("www.cookbook-server.example", "/servertime.php"),
 }
+ANNOUNCED = {
+    ("www.recipe-portal.example", "/ek_recpack.php"),
+    ("www.recipe-portal.example", "/nk_loadxml.php"),
+}
 
 
 class Handler(BaseHTTPRequestHandler):
@@ -45,6 +51,8 @@ class Handler(BaseHTTPRequestHandler):
         path = url.path
         if (host, path) in REFUSED:
             return self.send(403, b"")
+        if (host, path) in ANNOUNCED:
+            return self.send(200, b"OK")
         name = FILES.get((host, path))
         if name is None and host == PACKS[0] and path.startswith(PACKS[1]):
             name = os.path.join("recipepack", os.path.basename(path))
