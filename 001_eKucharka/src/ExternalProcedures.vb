@@ -41,7 +41,7 @@ Module ExternalProcedures
         If File.Exists(szFileName) Then File.Delete(szFileName)
 
 
-        image.Save(szFileName, codecInfo, encoderParams)
+        image.Save(szFileName.Replace("\"c, IO.Path.DirectorySeparatorChar), codecInfo, encoderParams)
         Exit Sub
 ErrHandler:
         MsgBox("Error: " & Err.Number & " " & Err.Description & vbNewLine & "Choose a different name for file.")

@@ -118,7 +118,7 @@ Partial Public Class FEditRecipe
             ' The file name is resolved under the Main pictures folder. The picture box is then
             ' replaced by the resized one, limited to 300 for the recipe and 200 for the author
             ' picture.
-            FPicture.Image = Image.FromFile(mValidPicture(App.Path + "\" + App.PicturesPath + "\Main\" + CashRecipeHtml.Picture))
+            FPicture.Image = Image.FromFile(mValidPicture(App.Path + "\" + App.PicturesPath + "\Main\" + CashRecipeHtml.Picture).Replace("\"c, IO.Path.DirectorySeparatorChar))
             FPicture = eResizeViewPicture(FPicture, CashRecipeHtml.Picture, 300)
             FTVideo.Text = CashRecipeHtml.Video
 
@@ -130,7 +130,7 @@ Partial Public Class FEditRecipe
             End If
 
             FTPictureInfo.Text = CashRecipeHtml.Picture
-            FPictureAuthor.Image = Image.FromFile(mValidPicture(App.Path + "\" + App.PicturesPath + "\Author\" + CashRecipeHtml.PictureAuthor))
+            FPictureAuthor.Image = Image.FromFile(mValidPicture(App.Path + "\" + App.PicturesPath + "\Author\" + CashRecipeHtml.PictureAuthor).Replace("\"c, IO.Path.DirectorySeparatorChar))
             FPictureAuthor = eResizeViewPicture(FPictureAuthor, CashRecipeHtml.PictureAuthor, 200)
             FTAuthorPictureInfo.Text = CashRecipeHtml.PictureAuthor
             FTextProcedures.Text = CashRecipeHtml.Procedure
@@ -146,7 +146,7 @@ Partial Public Class FEditRecipe
             FTNote.Text = ""
             FLName.Text = ""
             ' A new recipe is dated with the current date and time.
-            FTDate.Text = Now
+            FTDate.Value = Now
             FTBodyCount.Value = 0
             FTUnit.Text = App.DefaultUnit
             FTLanguage.Text = App.DefaultLanguage
@@ -169,7 +169,7 @@ Partial Public Class FEditRecipe
             FTPictureInfo.Text = ""
             FTextProcedures.Text = ""
             If App.DefaultAuthorPicture <> "" Then
-                FPictureAuthor.Image = Image.FromFile(mValidPicture(App.Path + "\" + App.PicturesPath + "\Author\" + App.DefaultAuthorPicture))
+                FPictureAuthor.Image = Image.FromFile(mValidPicture(App.Path + "\" + App.PicturesPath + "\Author\" + App.DefaultAuthorPicture).Replace("\"c, IO.Path.DirectorySeparatorChar))
             Else
                 FPictureAuthor.Image = Nothing
             End If

@@ -141,8 +141,8 @@ Partial Public Class FEditRecipe
             .FileName = Me.FTPictureInfo.Text
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 If .FileName <> "" Then
-                    Me.FTPictureInfo.Text = .FileName
-                    Me.FPicture.Image = Image.FromFile(Me.FTPictureInfo.Text)
+                    Me.FTPictureInfo.Text = .FileName.Replace(IO.Path.DirectorySeparatorChar, "\"c)
+                    Me.FPicture.Image = Image.FromFile(.FileName)
                     Me.FPicture = eKucharka.Functions.eResizeViewPicture(Me.FPicture, Me.FTPictureInfo.Text, 300)
                 End If
 
@@ -188,7 +188,7 @@ Partial Public Class FEditRecipe
                         ' Dir returns an empty string for a missing file, so a missing picture
                         ' leaves the preview empty instead of failing in Image.FromFile.
                         If Dir(xPath) <> "" Then
-                            .FPicture.Image = Image.FromFile(xPath)
+                            .FPicture.Image = Image.FromFile(xPath.Replace("\"c, IO.Path.DirectorySeparatorChar))
                             .FTPictureInfo.Text = mGrid(mIndexPictures, mIndex).Value
                         End If
 
@@ -329,7 +329,7 @@ Partial Public Class FEditRecipe
 
             If CashRecipe.Country <> CStr(eKucharka.Functions.eCountryToID(Me.FTCountry.Text)) Then xIsChange = True
             CashRecipe.Country = CStr(eKucharka.Functions.eCountryToID(Me.FTCountry.Text))
-            CashRecipe.Date_ = Me.FTDate.Text
+            CashRecipe.Date_ = Me.FTDate.Value.ToShortDateString
             If CashRecipe.Difficulty <> Me.FTDifficulty.SelectedIndex Then xIsChange = True
             CashRecipe.Difficulty = Me.FTDifficulty.SelectedIndex
             If CashRecipe.Favourite <> (Me.FTFavourite.CheckState = 1) Then xIsChange = True

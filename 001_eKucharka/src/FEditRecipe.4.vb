@@ -22,8 +22,8 @@ Partial Public Class FEditRecipe
             .FilterIndex = 1
             .FileName = FTAuthorPictureInfo.Text
             If .ShowDialog = Windows.Forms.DialogResult.OK AndAlso .FileName <> "" Then
-                FTAuthorPictureInfo.Text = .FileName
-                FPictureAuthor.Image = Image.FromFile(FTAuthorPictureInfo.Text)
+                FTAuthorPictureInfo.Text = .FileName.Replace(IO.Path.DirectorySeparatorChar, "\"c)
+                FPictureAuthor.Image = Image.FromFile(.FileName)
                 FPictureAuthor = Functions.eResizeViewPicture(FPictureAuthor, 200, 300)
             End If
         End With
@@ -89,11 +89,11 @@ Partial Public Class FEditRecipe
         FLName.Text = FTName.Text
     End Sub
 
-    Private Sub Combobox_IngredientUnits_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Combobox_IngredientUnits_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combobox_IngredientUnits.LostFocus
         Combobox_IngredientUnits.Visible = False
     End Sub
 
-    Private Sub Combobox_IngredientUnits_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Combobox_IngredientUnits_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combobox_IngredientUnits.TextChanged
         If Combobox_IngredientUnits.Visible Then
             FGridIngredients.Item(3, mActualRow).Value = Combobox_IngredientUnits.Text
         End If
@@ -212,9 +212,9 @@ Partial Public Class FEditRecipe
                     sFile = FGridIngredients.Item(6, e.RowIndex).Value
                 End If
                 If System.IO.File.Exists(sFile) Then
-                    FPicturePreview.Image = Image.FromFile(sFile)
+                    FPicturePreview.Image = Image.FromFile(sFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 Else
-                    FPicturePreview.Image = Image.FromFile(App.Path & "\ErrorPicture.jpg")
+                    FPicturePreview.Image = Image.FromFile((App.Path & "\ErrorPicture.jpg").Replace("\"c, IO.Path.DirectorySeparatorChar))
                 End If
                 If Not FPicturePreview.Image Is Nothing Then
                     ' The longer side is capped at 300 with the aspect ratio kept, so 600x400
@@ -269,9 +269,10 @@ Partial Public Class FEditRecipe
 
     ''' <summary>
     ''' When text is entered in column 4 with the unit and quantity empty, the free text is passed
-    ''' to eReformatIngredients and its parts are spread over the columns.
+    ''' to eReformatIngredients and its parts are spread over the columns. Mono commits the cell only
+    ''' after CellValidated, so CellLeave runs it too; a row already parsed is left alone.
     ''' </summary>
-    Private Sub FGridIngredients_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGridIngredients.CellValidated
+    Private Sub FGridIngredients_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGridIngredients.CellValidated, FGridIngredients.CellLeave
         If e.ColumnIndex = 4 Then
             If FGridIngredients.Item(e.ColumnIndex, e.RowIndex).Value <> "" And FGridIngredients.Item(e.ColumnIndex - 1, e.RowIndex).Value = "" And FGridIngredients.Item(e.ColumnIndex - 2, e.RowIndex).Value = "" Then
                 '== Do chyby tam dal nejakou zkratku, ale nevyplnil pocet kusu. K tomu jeste neco dopsal
@@ -337,8 +338,8 @@ Partial Public Class FEditRecipe
         If FID.Text <> "" And FID.Text <> "_IMPORT_" Then 'soucasne editace
             If CashRecipeHtml.Name <> FTName.Text Then Return True
             ' The dates are compared as text: the converted stored integer against the picker's
-            ' displayed text.
-            If eIntegerToDate(CashRecipeHtml.Date_) <> FTDate.Text Then Return True
+            ' date as short text (Mono gives an empty Text until the picker's tab has been shown).
+            If eIntegerToDate(CashRecipeHtml.Date_) <> FTDate.Value.ToShortDateString Then Return True
             If FTBodyCount.Value <> CashRecipeHtml.BodyCount Then Return True
             If FTUnit.Text <> CashRecipeHtml.Unit Then Return True
             If FTLanguage.Text <> CashRecipeHtml.Language Then Return True
@@ -362,7 +363,8 @@ Partial Public Class FEditRecipe
             If FTUserItem2.Text <> CashRecipeHtml.UserItem2 Then Return True
             If FTUserItem3.Text <> CashRecipeHtml.UserItem3 Then Return True
             If FTNote.Text <> CashRecipeHtml.Note Then Return True
-            If FTSearchText.Text <> CashRecipeHtml.SearchText Then Return True
+            ' Load shows the search text only for an online recipe; an offline one keeps it from the ingredients.
+            If FTSearchText.Text <> CashRecipeHtml.SearchText And FTIsOnline.Checked Then Return True
             ' SubCategory is held as a string, so the index is converted first; index 2 is
             ' compared with "2".
             If CStr(FTSubCategory.SelectedIndex) <> CashRecipeHtml.SubCategory Then Return True

@@ -15,7 +15,7 @@ Public Class FImportRecipesInternet
             .FilterIndex = 1
             .FileName = ""
             If .ShowDialog = Windows.Forms.DialogResult.OK AndAlso .FileName <> "" Then
-                FTPictureInfo.Text = .FileName
+                FTPictureInfo.Text = .FileName.Replace(IO.Path.DirectorySeparatorChar, "\"c)
                 FPicture.Image = Image.FromFile(.FileName)
             End If
         End With

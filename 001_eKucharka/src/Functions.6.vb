@@ -370,13 +370,13 @@ Partial Module Functions
         RPicture(1) = ""
         mRec = Firebird.SelectSQL("SELECT rPicture FROM Recipe WHERE rID='" & Replace(mRecipe_ID, "'", "''") & "'")
         If mRec <> "" Then
-            RPicture(0) = App.Path & "\" & App.PicturesPath & "\Main\" & mRec
+            RPicture(0) = mRec
         End If
 
         mRec = Firebird.SelectSQL("SELECT rPictureAuthor FROM Recipe WHERE rID='" & Replace(mRecipe_ID, "'", "''") & "'")
         If mRec <> "" Then
             ReDim Preserve RPicture(1)
-            RPicture(1) = App.Path & "\" & App.PicturesPath & "\Author\" & mRec
+            RPicture(1) = mRec
         End If
 
         ' The picture names are read before this DELETE because the recipe row no longer exists
@@ -391,13 +391,13 @@ Partial Module Functions
                 ' A picture file is deleted only when this count returns "0", so a file still
                 ' named by another Recipe row stays on disk.
                 If Firebird.SelectSQL("SELECT count(rID) FROM Recipe WHERE rPicture='" & Replace(RPicture(0), "'", "''") & "'") = "0" Then
-                    If File.Exists(App.Path & "\" & App.PicturesPath & "\Main" & RPicture(0)) Then mRemoveFile(App.Path & "\" & App.PicturesPath & "\Main" & RPicture(0))
+                    If File.Exists(App.Path & "\" & App.PicturesPath & "\Main\" & RPicture(0)) Then mRemoveFile(App.Path & "\" & App.PicturesPath & "\Main\" & RPicture(0))
                 End If
             End If
             'Vymazani obrazku v autroskem receptu
             If RPicture(1) <> "" Then
-                If Firebird.SelectSQL("SELECT count(rID) FROM Recipe WHERE rPicture='" & Replace(RPicture(1), "'", "''") & "'") = "0" Then
-                    If File.Exists(App.Path & "\" & App.PicturesPath & "\Author" & RPicture(1)) Then mRemoveFile(App.Path & "\" & App.PicturesPath & "\Author" & RPicture(1))
+                If Firebird.SelectSQL("SELECT count(rID) FROM Recipe WHERE rPictureAuthor='" & Replace(RPicture(1), "'", "''") & "'") = "0" Then
+                    If File.Exists(App.Path & "\" & App.PicturesPath & "\Author\" & RPicture(1)) Then mRemoveFile(App.Path & "\" & App.PicturesPath & "\Author\" & RPicture(1))
                 End If
             End If
             'Vymazani Ingredienci
@@ -409,7 +409,7 @@ Partial Module Functions
             For A = 0 To UBound(RIngredients)
                 If RIngredients(A) <> "" Then
                     If Firebird.SelectSQL("SELECT count(rID) FROM Ingredients WHERE rPicture='" & Replace(RIngredients(A), "'", "''") & "'") = "0" Then
-                        If File.Exists(App.Path & "\" & App.PicturesPath & "\Ingredient" & RIngredients(A)) Then mRemoveFile(App.Path & "\" & App.PicturesPath & "\Ingredient" & RIngredients(A))
+                        If File.Exists(App.Path & "\" & App.PicturesPath & "\Ingredient\" & RIngredients(A)) Then mRemoveFile(App.Path & "\" & App.PicturesPath & "\Ingredient\" & RIngredients(A))
                     End If
                 End If
             Next A
