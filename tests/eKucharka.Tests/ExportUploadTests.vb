@@ -104,9 +104,11 @@ Public Class ExportUploadTests
     ''' <summary>Spustí FMainWorker jako FMain_Load a počká na jeho konec (online kontroly FTUpdate se nespouštějí).</summary>
     Private Sub RunStartWorker(ByVal f As FMain)
         f.FMainWorker.RunWorkerAsync()
-        Do While f.FMainWorker.IsBusy
+        Dim mLimit = Now.AddSeconds(90)
+        Do While f.FMainWorker.IsBusy And Now < mLimit
             Application.DoEvents()
         Loop
+        Assert.False(f.FMainWorker.IsBusy)
         f.FTUpdate.Stop()
     End Sub
 
