@@ -16,6 +16,8 @@ Module TestDb
     ''' </summary>
     Function NewDatabase() As String
         Dim mBin = AppDomain.CurrentDomain.BaseDirectory
+        ' The program runs in the Czech culture (README), so the tests do too.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("cs-CZ")
         Firebird.CloseSQLConnection()
         If mLastDir IsNot Nothing Then Directory.Delete(mLastDir, True)
         mLastDir = Path.Combine(Path.GetTempPath(), "eKucharka.Tests." & Guid.NewGuid().ToString("N"))
