@@ -155,6 +155,10 @@ Partial Public Class FEditRecipe
             FTTime.Value = 0
             FTCountry.Text = eIDToCountry(CInt(App.DefaultCountry), True)
             FTCategory.SelectedIndex = -1
+            FTSubCategory.SelectedIndex = -1
+            FTUserItem1.SelectedIndex = -1
+            FTUserItem2.SelectedIndex = -1
+            FTUserItem3.SelectedIndex = -1
             FCheckUncheck(FTIsOnline, False)
             FCheckUncheck(FTIsBio, False)
             FCheckUncheck(FTVerifing, False)

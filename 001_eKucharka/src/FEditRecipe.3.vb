@@ -367,9 +367,9 @@ Partial Public Class FEditRecipe
             CashRecipe.Language = Me.FTLanguage.Text
 
             'Uložení user položek do cashe
-            If Me.FTUserItem1.Visible Then CashRecipe.UserItem1 = Me.FTUserItem1.Text
-            If Me.FTUserItem2.Visible Then CashRecipe.UserItem2 = Me.FTUserItem2.Text
-            If Me.FTUserItem3.Visible Then CashRecipe.UserItem3 = Me.FTUserItem3.Text
+            If App.UserFieldDefVisible1 Then CashRecipe.UserItem1 = Me.FTUserItem1.Text
+            If App.UserFieldDefVisible2 Then CashRecipe.UserItem2 = Me.FTUserItem2.Text
+            If App.UserFieldDefVisible3 Then CashRecipe.UserItem3 = Me.FTUserItem3.Text
 
             '==========================================
             'Nová varianta pro složku internet

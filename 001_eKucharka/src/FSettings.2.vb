@@ -41,7 +41,6 @@ Partial Public Class FSettings
         ' InitializeTemplates picks template folders from Combo_Language.Text, so that combo must
         ' hold its value before this call.
         InitializeTemplates()
-        Me.FTCountry.SelectedIndex = App.DefaultCountry
         Me.Text_NewRecipe.Value = App.NovyReceptMaxDni
 
         Text_RemindCallendar.Value = NactiNastaveni("eRemindCallendar", "0")

@@ -384,7 +384,7 @@ EndS:
                             SaveField(mItems(4, i), 0) & ", " & SaveField(mItems(5, i), 0) & ")", "")
         Next
         Call LoadNamesShoppingLists()
-        Call LoadShoppingList(mName)
+        Me.Text_name.Text = mName
     End Sub
     Private Sub Button_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_print.Click
         Dim mID As String, mItems As String(,)

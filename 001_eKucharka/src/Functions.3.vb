@@ -345,7 +345,7 @@ Partial Module Functions
             End Select
             If LenCount < UBound(ArrYear, 2) Then
                 If mZakazaneSuroviny_ Then
-                    Vysledek = Vysledek & " AND "
+                    Vysledek = Vysledek & " OR "
                 Else
                     Select Case ArrYear(3, LenCount)
                         Case "?"

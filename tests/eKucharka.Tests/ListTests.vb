@@ -158,13 +158,14 @@ Public Class ListTests
         Node(f, "Category0")
         WithDialog(Sub() Raise(f.FBZakSurNastaveni, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.FBZakSurNastaveni.Links(0))),
                    Sub(d)
-                       d.Controls.OfType(Of TextBox).First().Text = "máslo"
+                       d.Controls.OfType(Of TextBox).First().Text = "máslo mouka"
                        d.AcceptButton.PerformClick()
                    End Sub)
-        Assert.Equal("máslo", Main.App.ZakazaneSuroviny)
+        Assert.Equal("máslo mouka", Main.App.ZakazaneSuroviny)
         Assert.Equal(ALL, Names(f))
+        ' A recipe with any of the forbidden ingredients is hidden.
         f.FCZakSuroviny.Checked = True
-        Assert.Equal("Bramborová polévka, Palačinky, Zeleninový salát", Names(f))
+        Assert.Equal("Bramborová polévka, Zeleninový salát", Names(f))
         f.FTHledejText.Text = "brambory"
         Raise(f.FBHledej, "OnClick", EventArgs.Empty)
         Assert.Equal("Bramborová polévka", Names(f))
@@ -172,7 +173,7 @@ Public Class ListTests
         Assert.Equal("Bramborová polévka, Vařené brambory", Names(f))
 
         SetSettingsApp(f)
-        Assert.Equal("máslo", NactiNastaveni("eZakazaneSuroviny", ""))
+        Assert.Equal("máslo mouka", NactiNastaveni("eZakazaneSuroviny", ""))
     End Sub
 
     <Fact>

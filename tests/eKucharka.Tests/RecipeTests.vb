@@ -135,6 +135,48 @@ Public Class RecipeTests
     End Sub
 
     <Fact>
+    Public Sub NovyRecept_UzivatelskePolozkyZPrvniKarty_DalsiNovyZacinaPrazdny()
+        NewDb()
+        App.UserFieldDefVisible1 = True : App.UserFieldDefVisible2 = True : App.UserFieldDefVisible3 = True
+        For i = 1 To 3
+            mParamSQL("INSERT INTO UserFields (rID, rName, rParent_ID, rUserDefItem, rPositions) VALUES (@p0, @p1, 0, @p0, 1)", i, "Položka " & i)
+        Next
+        eKucharka.My.MyProject.Forms.FEditRecipe = Nothing
+        Dim mSecond As String = Nothing
+        Dim mIdle As EventHandler = Sub()
+                                        Dim f = eKucharka.My.MyProject.Forms.FEditRecipe
+                                        If Not f.Visible Then Exit Sub
+                                        RemoveHandler Application.Idle, mIdle
+                                        f.FTName.Text = "Guláš"
+                                        f.FTCategory.SelectedIndex = f.FTCategory.FindStringExact(Lng("CAT00002"))
+                                        f.FTextProcedures.Text = "Vařit."
+                                        f.FTSubCategory.SelectedIndex = 2
+                                        For Each c In {f.FTUserItem1, f.FTUserItem2, f.FTUserItem3}
+                                            c.SelectedIndex = 1
+                                        Next
+                                        ' Uloženo z první karty: combo na kartě Ostatní hlásí Visible = False.
+                                        f.FTabs.SelectedIndex = 0
+                                        f.FBOK.PerformClick()
+                                    End Sub
+        AddHandler Application.Idle, mIdle
+        FM.mNewRecipe()
+        Dim mID = Firebird.SelectSQL("SELECT rID FROM Recipe")
+        Assert.Equal({"2", "1", "2", "3"}, {Field("rSubCategory_ID", mID), Field("rUserItem1_ID", mID), Field("rUserItem2_ID", mID), Field("rUserItem3_ID", mID)})
+
+        ' Stejné okno editoru pro další nový recept: podkategorie a položky jsou prázdné.
+        mIdle = Sub()
+                    Dim f = eKucharka.My.MyProject.Forms.FEditRecipe
+                    If Not f.Visible Then Exit Sub
+                    RemoveHandler Application.Idle, mIdle
+                    mSecond = f.FTSubCategory.SelectedIndex & "|" & f.FTUserItem1.Text & f.FTUserItem2.Text & f.FTUserItem3.Text
+                    f.Close()
+                End Sub
+        AddHandler Application.Idle, mIdle
+        FM.mNewRecipe()
+        Assert.Equal("-1|", mSecond)
+    End Sub
+
+    <Fact>
     Public Sub Duplicita_StejnyNazevAPostup_JenJinyRecept()
         NewDb()
         Dim mID = Save("Babiččin 'guláš'", "Vařit 2 hodiny.")

@@ -77,6 +77,8 @@ Public Class SettingsTests
         SetINIFile(App.Path & "\eKucharka.ini", "language", "english")
         f.Text_Name.Text = "Jana Nováková"
         f.Text_NewRecipe.Value = 14
+        ' The last country: its ID is past the end of the list.
+        f.FTCountry.SelectedIndex = f.FTCountry.Items.Count - 1
         f.Check_ValidateDuplicity.Checked = True
         f.Text_ConnectionInternet.SelectedIndex = 2
         f.CheckBox_LocalizeRecipes.Checked = True
@@ -107,6 +109,7 @@ Public Class SettingsTests
         f2.Show()
         Assert.Equal("Jana Nováková", f2.Text_Name.Text)
         Assert.Equal(14, f2.Text_NewRecipe.Value)
+        Assert.Equal(f2.FTCountry.Items.Count - 1, f2.FTCountry.SelectedIndex)
         Assert.True(f2.Check_ValidateDuplicity.Checked)
         Assert.Equal(2, f2.Text_ConnectionInternet.SelectedIndex)
         Assert.True(f2.CheckBox_LocalizeRecipes.Checked)

@@ -124,6 +124,28 @@ Public Class ShoppingCalendarTests
         Assert.Contains("2 l voda z kohoutku<br>", PreviewHtml(3))
     End Sub
 
+    <Fact>
+    Public Sub NakupniSeznam_KopieSeUkazeAPrijmeRadekPodSvymJmenem()
+        Sql("INSERT INTO ShoppingList (rID, rName) VALUES (1, 'Sobota')")
+        Sql("INSERT INTO ShoppingListRows (rID, rParent_ID, rOrder, rCaption) VALUES (1, 1, 1, 'chléb')")
+        Dim s As New FShoppingList
+        s.Show()
+        ' The copy sorts after the original, which LoadNamesShoppingLists selects first. Mono's InputBox is a plain Form.
+        mActions("Form") = Sub(f)
+                                     f.Controls.OfType(Of TextBox).First().Text = "Sobota 2"
+                                     f.AcceptButton.PerformClick()
+                                 End Sub
+        RaiseClick(s.menu_copy)
+        Assert.Equal({"Sobota 2", "chléb"}, {s.Text_name.Text, s.FGridIngredients.Item(5, 0).Value})
+        RaiseClick(s.ToolBar_New)
+        s.FGridIngredients.CurrentCell = s.FGridIngredients.Item(5, 1)
+        s.FGridIngredients.BeginEdit(True)
+        s.FGridIngredients.EditingControl.Text = "máslo"
+        s.FGridIngredients.EndEdit()
+        s.Close()
+        Assert.Equal({"Sobota 2|chléb", "Sobota 2|máslo", "Sobota|chléb"}, SelectSQLArray("SELECT L.rName || '|' || R.rCaption FROM ShoppingListRows R JOIN ShoppingList L ON L.rID = R.rParent_ID ORDER BY 1"))
+    End Sub
+
     ''' <summary>Sets the date and the dish (1 lunch, 2 dinner) in FAddCallendar and confirms.</summary>
     Private Function Plan(ByVal mDate As Date, ByVal mDish As Integer) As Action(Of Form)
         Return Sub(f)
