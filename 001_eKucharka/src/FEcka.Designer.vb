@@ -24,6 +24,9 @@ Partial Class FEcka
     Private Sub InitializeComponent()
         Me.Label_Title = New System.Windows.Forms.Label
         Me.Close_Button = New System.Windows.Forms.Button
+        Me.Label_Filter = New System.Windows.Forms.Label
+        Me.Text_Filter = New System.Windows.Forms.TextBox
+        Me.List_Ecka = New System.Windows.Forms.ListBox
         Me.SuspendLayout()
         '
         'Label_Title
@@ -40,20 +43,48 @@ Partial Class FEcka
         'Close_Button
         '
         Me.Close_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Close_Button.Location = New System.Drawing.Point(205, 60)
+        Me.Close_Button.Location = New System.Drawing.Point(305, 376)
         Me.Close_Button.Name = "Close_Button"
         Me.Close_Button.Size = New System.Drawing.Size(67, 23)
-        Me.Close_Button.TabIndex = 1
+        Me.Close_Button.TabIndex = 4
         Me.Close_Button.Tag = "GLO00002"
         Me.Close_Button.Text = "_Zavřít"
         Me.Close_Button.UseVisualStyleBackColor = True
+        '
+        'Label_Filter
+        '
+        Me.Label_Filter.AutoSize = True
+        Me.Label_Filter.Location = New System.Drawing.Point(12, 47)
+        Me.Label_Filter.Name = "Label_Filter"
+        Me.Label_Filter.Size = New System.Drawing.Size(45, 13)
+        Me.Label_Filter.TabIndex = 1
+        Me.Label_Filter.Tag = "ECK00002"
+        Me.Label_Filter.Text = "_Hledat:"
+        '
+        'Text_Filter
+        '
+        Me.Text_Filter.Location = New System.Drawing.Point(63, 44)
+        Me.Text_Filter.Name = "Text_Filter"
+        Me.Text_Filter.Size = New System.Drawing.Size(309, 20)
+        Me.Text_Filter.TabIndex = 2
+        '
+        'List_Ecka
+        '
+        Me.List_Ecka.FormattingEnabled = True
+        Me.List_Ecka.Location = New System.Drawing.Point(12, 72)
+        Me.List_Ecka.Name = "List_Ecka"
+        Me.List_Ecka.Size = New System.Drawing.Size(360, 290)
+        Me.List_Ecka.TabIndex = 3
         '
         'FEcka
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Close_Button
-        Me.ClientSize = New System.Drawing.Size(284, 95)
+        Me.ClientSize = New System.Drawing.Size(384, 411)
+        Me.Controls.Add(Me.List_Ecka)
+        Me.Controls.Add(Me.Text_Filter)
+        Me.Controls.Add(Me.Label_Filter)
         Me.Controls.Add(Me.Close_Button)
         Me.Controls.Add(Me.Label_Title)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -71,4 +102,7 @@ Partial Class FEcka
     End Sub
     Friend WithEvents Label_Title As System.Windows.Forms.Label
     Friend WithEvents Close_Button As System.Windows.Forms.Button
+    Friend WithEvents Label_Filter As System.Windows.Forms.Label
+    Friend WithEvents Text_Filter As System.Windows.Forms.TextBox
+    Friend WithEvents List_Ecka As System.Windows.Forms.ListBox
 End Class

@@ -4,7 +4,7 @@
 ''' <summary>
 ''' A fresh database for each test, made from data.int, which the build makes from the shipped
 ''' 001_eKucharka/db/data.sql and copies here together with eKucharka.ini and the program's folders
-''' of language files, templates and pages.
+''' of language files, templates and pages, and the E-number list.
 ''' </summary>
 Module TestDb
     Private mLastDir As String
@@ -27,6 +27,7 @@ Module TestDb
         For Each mFolder In {"Language", "Templates", "Html", "Help"}
             My.Computer.FileSystem.CopyDirectory(Path.Combine(mBin, mFolder), Path.Combine(mLastDir, mFolder))
         Next
+        File.Copy(Path.Combine(mBin, "Ecka.txt"), Path.Combine(mLastDir, "Ecka.txt"))
         ' Mono finds the native client through the libfbembed.so link in the current folder.
         Environment.CurrentDirectory = mBin
         Main.App.Path = mLastDir

@@ -42,6 +42,33 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub Ecka_ZeSouboru_FiltrujeKodemASlovemNazvu()
+        TestDb.NewDatabase()
+        App.Language = "czech"
+        InitializeLanguage("czech", 0)
+        Dim f As New FMain
+        Dim mCount As Integer
+        Dim mShown As New List(Of String)
+        AddHandler mTimer.Tick, Sub()
+                                    For Each e In Application.OpenForms.OfType(Of FEcka).Where(Function(x) x.Visible).ToArray()
+                                        mCount = e.List_Ecka.Items.Count
+                                        For Each mFilter In {"E330", "kyselina"}
+                                            e.Text_Filter.Text = mFilter
+                                            mShown.Add(String.Join("|", e.List_Ecka.Items.Cast(Of String)))
+                                        Next
+                                        e.Close()
+                                    Next
+                                End Sub
+        mTimer.Start()
+        Dim onNavigating = GetType(WebBrowser).GetMethod("OnNavigating", BindingFlags.NonPublic Or BindingFlags.Instance)
+        onNavigating.Invoke(f.FFTools, {New WebBrowserNavigatingEventArgs(New Uri("ekucharkasite:openecka"), "")})
+        Assert.True(mCount > 300)
+        Assert.Equal("E330" & vbTab & "Kyselina citronová", mShown(0))
+        Assert.Contains("E260" & vbTab & "Kyselina octová|", mShown(1))
+        Assert.DoesNotContain("Dusitan", mShown(1))
+    End Sub
+
+    <Fact>
     Public Sub BMI_ZeZadanychHodnot_APrazdnyVstupOdmitne()
         Dim f As New FBMI
         f.Text_PohlaviM.Checked = True
