@@ -37,4 +37,16 @@ Public Class AdminTests
         Assert.Equal(mPacked, ExportUploadTests.ImportIntoNewApp(mDir & "/ftp/recipepack/20240105.ecf"))
     End Sub
 
+    <Fact>
+    Public Sub ExportObsahu_Tlacitko2_ZapiseTriExportyDvouReceptu()
+        Dim mDir = ExportUploadTests.NewApp(2, True)
+        ' Webové kategorie správce mají rID od 90.
+        AuxiliaryFunction.ExecuteSQL("INSERT INTO Category (rID, rCategory, rParent_ID, rPositions) VALUES (90, 'CAT00001', 0, 2)")
+        AuxiliaryFunction.ExecuteSQL("UPDATE Recipe SET rAdminSending = 1, rCategory_ID = 90")
+        Dim f As New FMain
+        GetType(Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Button2, {EventArgs.Empty})
+        Assert.Equal({"recipe_n_90_0.txt", "recipe_r_90_0.txt", "recipeexport_0.txt"}, Directory.GetFiles(mDir & "/Temp/Tmp1").Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s).ToArray())
+        Assert.Equal("T1" & vbTab & "Recept 1" & vbCrLf & "T2" & vbTab & "Recept 2", File.ReadAllText(mDir & "/Temp/Tmp1/recipe_n_90_0.txt"))
+    End Sub
+
 End Class
