@@ -72,7 +72,7 @@ Public Class FAddShoppingList
                 If e.KeyCode = Keys.Insert Then
                     ' Insert also moves the selection to the next row, unless the current row is
                     ' the last.
-                    If mGridRowIndex < FGridIngredients.RowCount - 1 Then FGridIngredients.Item(2, mGridRowIndex + 1).Selected = True
+                    If mGridRowIndex < FGridIngredients.RowCount - 1 Then FGridIngredients.CurrentCell = FGridIngredients.Item(2, mGridRowIndex + 1)
                 End If
             End If
 
@@ -84,7 +84,7 @@ Public Class FAddShoppingList
             ' The new row starts unticked and is not stored until ticked. Selection goes to its
             ' quantity cell.
             FGridIngredients.Rows.Add()
-            FGridIngredients.Item(3, FGridIngredients.RowCount - 1).Selected = True
+            FGridIngredients.CurrentCell = FGridIngredients.Item(3, FGridIngredients.RowCount - 1)
         End If
     End Sub
 
@@ -117,7 +117,7 @@ Public Class FAddShoppingList
                         .Item(cSynch, mGridRowIndex).Style.BackColor = mColor
                     Next
                     ' Alt+arrow calls pass False, so in that case the selection is not set here.
-                    If mMove = True Then .Item(2, mGridRowIndex - 1).Selected = True
+                    If mMove = True Then .CurrentCell = .Item(2, mGridRowIndex - 1)
                 End With
             End If
         End If
@@ -137,7 +137,7 @@ Public Class FAddShoppingList
                         .Item(cSynch, mGridRowIndex + 1).Style.BackColor = .Item(cSynch, mGridRowIndex).Style.BackColor
                         .Item(cSynch, mGridRowIndex).Style.BackColor = mColor
                     Next
-                    If mMove = True Then .Item(2, mGridRowIndex + 1).Selected = True
+                    If mMove = True Then .CurrentCell = .Item(2, mGridRowIndex + 1)
                 End With
             End If
         End If
@@ -253,7 +253,7 @@ Public Class FAddShoppingList
 
     Private Sub ToolBar_New_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_New.Click
         FGridIngredients.Rows.Add()
-        FGridIngredients.Item(3, FGridIngredients.RowCount - 1).Selected = True
+        FGridIngredients.CurrentCell = FGridIngredients.Item(3, FGridIngredients.RowCount - 1)
     End Sub
 
     Private Sub ToolBar_Convert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_Convert.Click

@@ -124,7 +124,7 @@ Partial Public Class FEditRecipe
             yIndex = eKucharka.Functions.FSelectRowGrid(FGridProcedures)
             If mIndex <> yIndex Then
                 FGridProcedures.Rows(yIndex).Selected = False
-                FGridProcedures(2, mIndex).Selected = True
+                FGridProcedures.CurrentCell = FGridProcedures(2, mIndex)
             End If
         End If
     End Sub

@@ -298,7 +298,7 @@ Partial Public Class FMain
                 For i = RadkaTP To RadkaT Step RadkaF
                     ' Column 3 is compared as a case-insensitive prefix of the typed text.
                     If LCase(Strings.Left(FGrid.Item(3, i).Value, Len(FQuickSearch.Text))) = LCase(FQuickSearch.Text) Then
-                        FGrid.Item(3, i).Selected = True
+                        FGrid.CurrentCell = FGrid.Item(3, i)
                         FQuickSearch.BackColor = Color.FromArgb(243, 254, 247)
                         Exit Sub
                     End If
@@ -326,7 +326,7 @@ Partial Public Class FMain
 
             For i As Integer = 0 To FGrid.Rows.Count - 1
                 If LCase(Strings.Left(FGrid.Item(3, i).Value, Len(FQuickSearch.Text))) = LCase(FQuickSearch.Text) Then
-                    FGrid.Item(3, i).Selected = True
+                    FGrid.CurrentCell = FGrid.Item(3, i)
                     FQuickSearch.BackColor = Color.FromArgb(243, 254, 247)
                     Exit Sub
                 End If

@@ -147,7 +147,7 @@ EndS:
     Private Sub ToolBar_New_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_New.Click
         ' The new row reaches the database only when one of its cells is changed and validated.
         Me.FGridIngredients.Rows.Add()
-        Me.FGridIngredients.Item(3, Me.FGridIngredients.RowCount - 1).Selected = True
+        Me.FGridIngredients.CurrentCell = Me.FGridIngredients.Item(3, Me.FGridIngredients.RowCount - 1)
     End Sub
     Private Sub ToolBar_Edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBar_Edit.Click
         GridEditItem()
@@ -254,7 +254,7 @@ EndS:
                     .Item(i, mGridRowIndex - 1).Value = .Item(i, mGridRowIndex).Value
                     .Item(i, mGridRowIndex).Value = mBuffIt
                 Next
-                If mMove = True Then .Item(3, mGridRowIndex - 1).Selected = True
+                If mMove = True Then .CurrentCell = .Item(3, mGridRowIndex - 1)
 
                 ' The flag is set before each save because SaveChangesRow clears it.
                 mIsEdited = True
@@ -276,7 +276,7 @@ EndS:
                     .Item(i, mGridRowIndex + 1).Value = .Item(i, mGridRowIndex).Value
                     .Item(i, mGridRowIndex).Value = mBuffIt
                 Next
-                If mMove = True Then .Item(3, mGridRowIndex + 1).Selected = True
+                If mMove = True Then .CurrentCell = .Item(3, mGridRowIndex + 1)
 
                 mIsEdited = True
                 SaveChangesRow(mGridRowIndex + 1)
@@ -326,7 +326,7 @@ EndS:
             DeleteOneRow()
         ElseIf e.KeyCode = Keys.Insert And e.Alt = True And e.Shift = False And e.Control = False Then
             Me.FGridIngredients.Rows.Add()
-            Me.FGridIngredients.Item(3, Me.FGridIngredients.RowCount - 1).Selected = True
+            Me.FGridIngredients.CurrentCell = Me.FGridIngredients.Item(3, Me.FGridIngredients.RowCount - 1)
         End If
     End Sub
     Public Sub DeleteOneRow()
@@ -345,9 +345,9 @@ EndS:
                     ' The same position is selected again, or the last row if the deleted row was
                     ' last.
                     If .RowCount > mGridIndex Then
-                        .Item(3, mGridIndex).Selected = True
+                        .CurrentCell = .Item(3, mGridIndex)
                     ElseIf .RowCount > 0 Then
-                        .Item(3, .RowCount - 1).Selected = True
+                        .CurrentCell = .Item(3, .RowCount - 1)
                     End If
                 End With
             End If

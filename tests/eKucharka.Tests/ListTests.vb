@@ -229,6 +229,23 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub RychleHledani_SipkyKrokujiShodami()
+        Dim f = NewList()
+        Main.App.TemplatesPreview = "czech\nahled.htm"
+        Main.TemplatePreviewHtml(1) = ""
+        Insert("Recipe", "rID, rName, rIsErrorRecipe", "R6", "Palačinky s džemem", 0)
+        Node(f, "Category0")
+        f.FQuickSearch.Text = "pal"
+        ' Down and Up move the selection, and the current row the preview shows, from match to match.
+        For Each k In {New KeyValuePair(Of Keys, String)(Keys.Down, "Pala&#269;inky s d&#382;emem"), New KeyValuePair(Of Keys, String)(Keys.Up, "Pala&#269;inky")}
+            Raise(f.FQuickSearch, "OnKeyDown", New KeyEventArgs(k.Key))
+            Assert.Equal({f.FGrid.CurrentRow.Index}, f.FGrid.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).ToArray())
+            Raise(f.FTView, "OnTick", EventArgs.Empty)
+            Assert.Contains("<h1>" & k.Value & "</h1>", Main.PreviewHtml(1))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Nahled_PoZmeneVyberu()
         Dim f = NewList()
         Main.App.TemplatesPreview = "czech\nahled.htm"

@@ -124,6 +124,24 @@ Public Class ShoppingCalendarTests
         Assert.Contains("2 l voda z kohoutku<br>", PreviewHtml(3))
     End Sub
 
+    <Fact>
+    Public Sub NakupniSeznam_RadekNahoruADolu_ZpetNaMiste()
+        Sql("INSERT INTO ShoppingList (rID, rName) VALUES (1, 'Sobota')")
+        For i = 1 To 3
+            Sql("INSERT INTO ShoppingListRows (rID, rParent_ID, rOrder, rCaption) VALUES (@p0, 1, @p1, @p2)", i, i, {"mouka", "mléko", "vejce"}(i - 1))
+        Next
+        Dim s As New FShoppingList
+        s.Show()
+        s.FGridIngredients.CurrentCell = s.FGridIngredients.Item(5, 2)
+        RaiseClick(s.ToolBar_Up)
+        Assert.Equal("vejce", s.FGridIngredients.Item(5, 1).Value)
+        RaiseClick(s.ToolBar_Down)
+        Assert.Equal({"mouka", "mléko", "vejce"}, s.FGridIngredients.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value)).ToArray())
+        Assert.Equal(2, s.FGridIngredients.CurrentRow.Index)
+        Assert.Equal("mouka,mléko,vejce", Firebird.SelectSQL("SELECT LIST(rCaption) FROM (SELECT rCaption FROM ShoppingListRows ORDER BY rOrder)"))
+        s.Close()
+    End Sub
+
     ''' <summary>Sets the date and the dish (1 lunch, 2 dinner) in FAddCallendar and confirms.</summary>
     Private Function Plan(ByVal mDate As Date, ByVal mDish As Integer) As Action(Of Form)
         Return Sub(f)
