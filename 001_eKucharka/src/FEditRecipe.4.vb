@@ -153,7 +153,7 @@ Partial Public Class FEditRecipe
             Else
                 Combobox_IngredientUnits.Visible = False
             End If
-            FGridIngredients.Item(mActualColumn, mActualRow).Value = Text_Unit.Text
+            FGridIngredients.Item(mActualColumn, mActualRow).Value = Text_Unit.Text : FGridIngredients.RefreshEdit()
             If Combobox_IngredientUnits.Visible Then
                 Dim i As Integer = Combobox_IngredientUnits.FindString(Text_Unit.Text)
                 If i > 0 Then

@@ -89,6 +89,16 @@ Public Class RecipeTests
             g.NotifyCurrentCellDirty(True)
             g.CurrentCell = g.Item(2, g.CurrentCell.RowIndex)
         Next
+        ' Řádek psaný do tří sloupců, jednotka do překryvného pole Text_Unit nad sloupcem jednotek.
+        f.FTabs.SelectedIndex = 1
+        Dim mRow = g.RowCount - 1
+        g.CurrentCell = g.Item(2, mRow)
+        g.EditingControl.Text = "500"
+        g.CurrentCell = g.Item(3, mRow)
+        f.Text_Unit.Text = "g"
+        g.CurrentCell = g.Item(4, mRow)
+        g.EditingControl.Text = "mouka"
+        g.CurrentCell = g.Item(2, mRow)
         ' Obrázek ze souborového dialogu (cesta se zpětnými lomítky).
         f.FTPictureInfo.Text = mFoto.Replace(Path.DirectorySeparatorChar, "\"c)
         f.FBOK.PerformClick()
@@ -100,7 +110,7 @@ Public Class RecipeTests
         Assert.Equal(CStr(eCategoryToID(Lng("CAT00002"))), r.Category)
         Assert.Equal(30, r.Time)
         Assert.Equal("Uvařit.", r.Procedure)
-        Assert.Equal({"3|ks|brambory", "1|l|voda", "2|lžíce|sůl"}, r.Ingredients_.Select(Function(i) i.Quantity & "|" & i.Unit & "|" & i.Text).ToArray())
+        Assert.Equal({"3|ks|brambory", "1|l|voda", "2|lžíce|sůl", "500|g|mouka"}, r.Ingredients_.Select(Function(i) i.Quantity & "|" & i.Unit & "|" & i.Text).ToArray())
         Assert.Equal(mID & ".jpg", r.Picture)
         Assert.True(File.Exists(Path.Combine(mDir, "Pictures", "Main", mID & ".jpg")))
     End Sub
