@@ -59,7 +59,7 @@ Public Class FView
     Public Sub RefreshView()
         ' The page is rebuilt only when it was not loaded from an http address, so a web page
         ' shown in the browser is left as it is.
-        If LCase(Microsoft.VisualBasic.Left(FHtml.Url.ToString, 7)) <> "http://" Then
+        If LCase(Microsoft.VisualBasic.Left(FHtml.Url?.ToString, 7)) <> "http://" Then
             RecipePreviewHtm(Text_ID.Text, 2)
             FHtml.DocumentText = PreviewHtml(2)
         End If

@@ -102,6 +102,10 @@ Public Class ToolsTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ButtonTool_FullView, {EventArgs.Empty})
         Assert.Equal({"FView"}, mOpened.ToArray())
         Assert.Contains("<h1>Brambora&#269;ka</h1>", PreviewHtml(2))
+        ' The larger-text button rebuilds the page with the next size.
+        Assert.Contains("<font size=""2"">", PreviewHtml(2))
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(eKucharka.My.MyProject.Forms.FView.ButtonTool_Large, {EventArgs.Empty})
+        Assert.Contains("<font size=""3"">", PreviewHtml(2))
     End Sub
 
 End Class
