@@ -241,12 +241,12 @@ Partial Public Class FSettings
                         ' Image.FromFile keeps its file locked until the image is released, so the
                         ' picture is loaded from the Tmp2 copy. This leaves the original free to
                         ' be deleted and rewritten below.
-                        FMain.FmPicture.Image = System.Drawing.Image.FromFile(mFilesArray(vQi))
+                        FMain.FmPicture.Image = System.Drawing.Image.FromFile(mFilesArray(vQi).Replace("\"c, IO.Path.DirectorySeparatorChar))
                         ' AutoSize makes the PictureBox take the image's own size, so the Height
                         ' and Width read next are the picture's pixel dimensions.
                         FMain.FmPicture.SizeMode = PictureBoxSizeMode.AutoSize
-                        intHeight = FMain.FmPicture.Height
-                        intWidth = FMain.FmPicture.Width
+                        intHeight = FMain.FmPicture.Image.Height
+                        intWidth = FMain.FmPicture.Image.Width
                         ' A picture is rewritten when either side exceeds 350, so 400 x 200 is
                         ' resized and 350 x 350 is left alone. Only .jpg and .gif files are
                         ' checked.

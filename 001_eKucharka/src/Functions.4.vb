@@ -171,8 +171,8 @@ Partial Module Functions
             ' picture's own dimensions.
             mPicture.SizeMode = PictureBoxSizeMode.AutoSize
 
-            mHControl = mPicture.Height
-            mWControl = mPicture.Width
+            mHControl = mPicture.Image.Height
+            mWControl = mPicture.Image.Width
 
             If mHControl > mMaxSize Or mWControl > mMaxSize Then
                 ' The ratio scales the longer side down to mMaxSize. For example, 700×350 with a

@@ -239,6 +239,19 @@ Public Class SettingsTests
         Dim mGrid = eKucharka.My.MyProject.Forms.FMain.FGrid
         Assert.Equal({"R1", "R2"}, mGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ArID").Value)).OrderBy(Function(x) x).ToArray())
         Assert.False(f.Visible)
+
+        ' A picture over 350 is shrunk to 350 on its longer side.
+        App.PicturesPath = "Pictures"
+        Dim mPicture = Path.Combine(App.Path, "Pictures", "Main", "R1.jpg")
+        Directory.CreateDirectory(Path.GetDirectoryName(mPicture))
+        Directory.CreateDirectory(Path.Combine(App.Path, "Temp", "Tmp2"))
+        Using b As New Drawing.Bitmap(800, 600)
+            b.Save(mPicture, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        ClickLink(f.LinkLabel8)
+        Using mImage = Drawing.Image.FromFile(mPicture)
+            Assert.Equal(New Drawing.Size(350, 262), mImage.Size)
+        End Using
         f.Close()
     End Sub
 
