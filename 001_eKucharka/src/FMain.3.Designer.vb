@@ -1030,7 +1030,7 @@ Partial Class FMain
         Me.Controls.Add(Me.PictureBox6)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.ClientSize = New System.Drawing.Size(1000, 700)
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "eKucharka "
         Me.ResumeLayout(False)
         Me.PerformLayout()
