@@ -179,19 +179,13 @@ Public Class ListTests
     <Fact>
     Public Sub PokrocileHledani_VraciVysledekDoSeznamu()
         Dim f = NewList()
-        ' FSearch writes its dates as Czech text, as on the user's machine.
-        Dim mCulture = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("cs-CZ")
-        Try
-            WithDialog(Sub() Raise(f.FBPokrocileHledani, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.FBPokrocileHledani.Links(0))),
-                       Sub(d)
-                           Dim s = DirectCast(d, FSearch)
-                           s.FTUserItem2.Text = "Rychlé"
-                           s.OK_Button.PerformClick()
-                       End Sub)
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = mCulture
-        End Try
+        ' FSearch writes its dates as Czech text, in the Czech culture that TestDb sets.
+        WithDialog(Sub() Raise(f.FBPokrocileHledani, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.FBPokrocileHledani.Links(0))),
+                   Sub(d)
+                       Dim s = DirectCast(d, FSearch)
+                       s.FTUserItem2.Text = "Rychlé"
+                       s.OK_Button.PerformClick()
+                   End Sub)
         Assert.Equal("Vařené brambory", Names(f))
     End Sub
 
