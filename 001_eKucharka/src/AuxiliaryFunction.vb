@@ -92,7 +92,7 @@ Module AuxiliaryFunction
         ElseIf TypeOf mControl Is Windows.Forms.ContextMenuStrip Then
             With DirectCast(mControl, Windows.Forms.ContextMenuStrip)
                 For mI = 0 To .Items.Count - 1
-                    SubLokal(.Items.Item(mI).Container)
+                    .Items.Item(mI).Text = TagLng(.Items.Item(mI).Tag, .Items.Item(mI).Text)
                 Next
             End With
         Else
@@ -212,6 +212,7 @@ Module AuxiliaryFunction
         Dim myOleDbCommand As New OleDb.OleDbCommand(mSQLSelect, myConnection)
         Dim myReader As OleDb.OleDbDataReader
 
+        Try
         myReader = myOleDbCommand.ExecuteReader()
 
         Dim mSizeI As Integer = -1
@@ -232,9 +233,12 @@ Module AuxiliaryFunction
             Next
         End While
 
-        myConnection.Close()
-        myReader = Nothing
         SelectSQLArrayExpanded_Access = mResultArray
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            myConnection.Close()
+            myReader = Nothing
+        End Try
     End Function
 
     ''' <summary>
@@ -267,6 +271,7 @@ Module AuxiliaryFunction
         Dim mCashData As String
         Dim mArrayValue() As String
         Dim mIsNewRecipe As Boolean
+        Dim mOldPicture() As String = New String() {"", ""}
 
         'nejprve se uloÌ receptura a pak teprve ing.
         mArray(0) = Main.CashRecipe.Picture
@@ -321,14 +326,14 @@ Module AuxiliaryFunction
             'Odebere se star· p¯Ìloha, pokud se uû na nic neodkazuje
             mCashData = SelectSQL("SELECT rPicture FROM Recipe WHERE rID='" & Replace(Main.CashRecipe.Id, "'", "''") & "'")
             If mCashData <> "" And mCashData <> Main.CashRecipe.Picture And CInt(SelectSQL("SELECT count(*) FROM Recipe WHERE (NOT rID in ('" & Replace(Main.CashRecipe.Id, "'", "''") & "')) AND rPicture ='" & Replace(mCashData, "'", "''") & "'")) = 0 Then
-                mRemoveFile(Main.App.Path & "\" & Main.App.PicturesPath & "\Main\" & mCashData)
+                mOldPicture(0) = Main.App.Path & "\" & Main.App.PicturesPath & "\Main\" & mCashData
             End If
 
             'Porovn· se zda se nezmÏnil pr· receptury
             'Odebere se star· p¯Ìloha, pokud se uû na nic neodkazuje
             mCashData = SelectSQL("SELECT rPictureAuthor FROM Recipe WHERE rID='" & Replace(Main.CashRecipe.Id, "'", "''") & "'")
             If mCashData <> "" And mCashData <> Main.CashRecipe.PictureAuthor And CInt(SelectSQL("SELECT count(*) FROM Recipe WHERE (NOT rID in ('" & Replace(Main.CashRecipe.Id, "'", "''") & "')) AND rPictureAuthor ='" & Replace(mCashData, "'", "''") & "'")) = 0 Then
-                mRemoveFile(Main.App.Path & "\" & Main.App.PicturesPath & "\Author\" & mCashData)
+                mOldPicture(1) = Main.App.Path & "\" & Main.App.PicturesPath & "\Author\" & mCashData
             End If
 
             'Upravuje se receptura
@@ -420,6 +425,8 @@ Module AuxiliaryFunction
             MsgBox(Lng("EDR00042") & "!" & vbNewLine & Lng("EDR00043") & "." & vbNewLine & vbNewLine & mResult, MsgBoxStyle.Critical, Lng("ERR00012"))
             Exit Function
         End If
+        If mOldPicture(0) <> "" Then mRemoveFile(mOldPicture(0))
+        If mOldPicture(1) <> "" Then mRemoveFile(mOldPicture(1))
 
         If mArray(0) <> "" Or mArray(1) <> "" Then
             'Hlavn√≠ foto
@@ -512,6 +519,11 @@ Module AuxiliaryFunction
             mResult = ExecuteSQL(mQueryText)
         Else
             mResult = ExecuteSQL("DELETE FROM Ingredients WHERE rRecipe_ID = " & SaveField(Main.CashRecipe.Id, 0))
+        End If
+        If mResult <> "OK" Then
+            SaveRecipe = False
+            MsgBox(Lng("EDR00044") & "!" & vbNewLine & Lng("EDR00043") & "." & vbNewLine & vbNewLine & mResult, MsgBoxStyle.Critical, Lng("ERR00012"))
+            Exit Function
         End If
 
         SaveRecipe = "OK"
