@@ -91,6 +91,7 @@ ErrHandler:
 LWorm:
 
         If Err.Number <> 0 Then
+            FileClose(1, 2)
             mFileEncodeAndDecode = True
             Err.Clear()
         End If
@@ -134,11 +135,13 @@ LWorm:
     Public Sub SetFileType(ByVal extension As String, ByVal FileType As String)
         Dim extKey As RegistryKey = Registry.ClassesRoot.CreateSubKey(extension)
         extKey.SetValue("", FileType)
+        extKey.Close()
     End Sub
 
     Public Sub SetFileDescription(ByVal FileType As String, ByVal Description As String)
         Dim desKey As RegistryKey = Registry.ClassesRoot.CreateSubKey(FileType)
         desKey.SetValue("", Description)
+        desKey.Close()
     End Sub
 
     Public Sub AddAction(ByVal FileType As String, ByVal Verb As String, ByVal ActionDescription As String)
@@ -152,13 +155,13 @@ LWorm:
     End Sub
 
     Public Sub SetDefaultAction(ByVal FileType As String, ByVal Verb As String)
-        Dim shellKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(FileType).OpenSubKey("Shell")
+        Dim shellKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(FileType).OpenSubKey("Shell", True)
         shellKey.SetValue("", Verb)
     End Sub
 
     Public Sub SetDefaultIcon(ByVal FileType As String, ByVal Icon As String)
-        Dim iconKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(FileType)
-        iconKey.SetValue("DefaultIcon", Icon)
+        Dim iconKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(FileType, True).CreateSubKey("DefaultIcon")
+        iconKey.SetValue("", Icon)
     End Sub
 
     Public Function MD5Hash(ByVal value As String) As Byte()
@@ -174,7 +177,7 @@ LWorm:
         DES.Key = MD5Hash(sPassword)
         DES.Mode = CipherMode.ECB
 
-        buffer = ASCIIEncoding.ASCII.GetBytes(stringToEncrypt)
+        buffer = Encoding.UTF8.GetBytes(stringToEncrypt)
 
         Return Convert.ToBase64String(DES.CreateEncryptor().TransformFinalBlock(buffer, 0, buffer.Length()))
     End Function
@@ -189,7 +192,7 @@ LWorm:
 
             Dim buffer As Byte() = Convert.FromBase64String(encryptedString)
 
-            Return ASCIIEncoding.ASCII.GetString(DES.CreateDecryptor().TransformFinalBlock(buffer, 0, buffer.Length))
+            Return Encoding.UTF8.GetString(DES.CreateDecryptor().TransformFinalBlock(buffer, 0, buffer.Length))
         Catch e As Exception
             MessageBox.Show("Invalid Key", "Decryption Failed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return "false"
@@ -218,8 +221,11 @@ LWorm:
 
         Dim fs As FileStream = New FileStream(mFile, FileMode.Open, FileAccess.Read, FileShare.Read, 8192)
 
-        _Crc32 = crcCalculator.GetCrc32(fs)
-        fs.Close()
+        Try
+            _Crc32 = crcCalculator.GetCrc32(fs)
+        Finally
+            fs.Close()
+        End Try
         Return String.Format("{0:X8}", _Crc32)
 
     End Function
