@@ -652,6 +652,7 @@ Public Class FCallendar
                 mListBox.Items.RemoveAt(mIndex)
 
                 GetLoadBoldDay()
+                mLastDate = Nothing
                 RefreshWeekMenu(MonthCalendar1.SelectionRange.Start)
             End If
         End If
