@@ -3,9 +3,9 @@ Public Class FConvertRecipe
     Private Sub FConvertRecipe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Me.Text = "_Prepocitani surovin" Then Functions.LokalForm(Me)
         If Not CashRecipeHtml.IsNoConversion Then
-            ' The spin box allows 1 to 100 (Minimum 1, default Maximum), so a count of zero or
-            ' less cannot be shown and the dialog closes.
-            If CashRecipeHtml.BodyCount > 0 Then
+            ' The spin box allows 1 to 100 (Minimum 1, default Maximum), so a count outside
+            ' that range cannot be shown and the dialog closes.
+            If CashRecipeHtml.BodyCount > 0 AndAlso CashRecipeHtml.BodyCount <= FTBodyCount.Maximum Then
                 FTBodyCount.Value = CashRecipeHtml.BodyCount
                 Label4.Text = CashRecipeHtml.Unit
                 If Trim(Label4.Text) = "" Then Label4.Text = LCase(Lng("MAI00155"))

@@ -113,6 +113,13 @@ Public Class ToolsTests
         Assert.Equal("250", r.Ingredients_(0).Quantity)
         Assert.Equal("špetka", r.Ingredients_(1).Quantity)
         Assert.Equal(2, r.BodyCount)
+
+        ' A recipe with more portions than the dialog's box holds (1 to 100) gets the message.
+        TestDb.NewDatabase()
+        CashRecipeHtml = New Recipe With {.BodyCount = 120}
+        Dim mOpened = CloseDialogs()
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(New FMain().ButtonTool_ConvertBody, {EventArgs.Empty})
+        Assert.Contains("MessageBoxForm", mOpened)
     End Sub
 
     <Fact>
