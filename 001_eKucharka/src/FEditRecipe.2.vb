@@ -101,7 +101,7 @@ Partial Public Class FEditRecipe
             If FTSubCategory.Items.Count > mCInt(CashRecipeHtml.SubCategory) Then
                 FTSubCategory.SelectedIndex = mCInt(CashRecipeHtml.SubCategory)
             Else
-                FTSubCategory.SelectedItem = 0
+                If FTSubCategory.Items.Count > 0 Then FTSubCategory.SelectedIndex = 0
             End If
             FCheckUncheck(FTIsOnline, CashRecipeHtml.IsOnlineRecipe)
             FCheckUncheck(FTVerifing, CashRecipeHtml.IsVerifing)
@@ -230,7 +230,7 @@ Partial Public Class FEditRecipe
                     If FTSubCategory.Items.Count > mCInt(CashRecipeImportHtml.SubCategory) Then
                         FTSubCategory.SelectedIndex = mCInt(CashRecipeImportHtml.SubCategory)
                     Else
-                        FTSubCategory.SelectedItem = 0
+                        If FTSubCategory.Items.Count > 0 Then FTSubCategory.SelectedIndex = 0
                     End If
                 End If
                 If CashRecipeImportHtml.Language <> "" Then FTLanguage.Text = CashRecipeImportHtml.Language
@@ -304,17 +304,18 @@ Partial Public Class FEditRecipe
         Dim FMain2 As New FMain
         ' Step rows are made 100 pixels high so longer text stays visible.
         FGridProcedures.Rows(e.RowIndex).Height = 100
-        ' When column 3 is empty, column 2 gets image 0 of the form's list. If that list is empty,
-        ' image 4 is taken from a new FMain's list. A non-empty column 3 gets image 1.
+        ' When column 3 is empty, the image column 1 gets image 0 of the form's list. If that list
+        ' is empty, image 4 is taken from a new FMain's list. A non-empty column 3 gets image 1.
         If FGridProcedures.Item(3, e.RowIndex).Value = "" Then
             If FImagesGrid.Images.Count > 0 Then
-                FGridProcedures.Item(2, e.RowIndex).Value = FImagesGrid.Images.Item(0)
+                FGridProcedures.Item(1, e.RowIndex).Value = FImagesGrid.Images.Item(0)
             Else
-                FGridProcedures.Item(2, e.RowIndex).Value = FMain2.FImageGrid.Images.Item(4)
+                FGridProcedures.Item(1, e.RowIndex).Value = FMain2.FImageGrid.Images.Item(4)
             End If
         Else
-            FGridProcedures.Item(2, e.RowIndex).Value = FImagesGrid.Images.Item(1)
+            FGridProcedures.Item(1, e.RowIndex).Value = FImagesGrid.Images.Item(1)
         End If
+        FMain2.Dispose()
         FMain2 = Nothing
     End Sub
 
@@ -340,6 +341,7 @@ Partial Public Class FEditRecipe
         Else
             FGridIngredients.Item(5, e.RowIndex).Value = FImagesGrid.Images.Item(1)
         End If
+        FMain2.Dispose()
         FMain2 = Nothing
     End Sub
 
@@ -476,7 +478,7 @@ Partial Public Class FEditRecipe
         Dim RowIndex As Integer = FSelectRowGrid(FGridProcedures)
         Dim i As Integer
         Dim var As Object
-        If RowIndex < FGridProcedures.Rows.Count - 1 Then
+        If RowIndex > -1 AndAlso RowIndex < FGridProcedures.Rows.Count - 1 Then
             FGridProcedures.EndEdit()
             ' The procedure grid swaps only columns 0 to 4, so the grid needs at least five
             ' columns. Unlike the ingredient grid, no image refresh follows.

@@ -121,6 +121,7 @@ Public Class RecipeTests
         Dim mID = Save("Guláš", , Picture(Path.Combine(mDir, "g.jpg")).Replace(Path.DirectorySeparatorChar, "\"c))
         Dim g = Grid(mID)
         Dim mUnchanged, mChanged As Boolean
+        Dim mStepEntered As Exception = Nothing
         Dim mIdle As EventHandler = Sub()
                                         Dim f = eKucharka.My.MyProject.Forms.FEditRecipe
                                         If Not f.Visible Then Exit Sub
@@ -128,6 +129,9 @@ Public Class RecipeTests
                                         mUnchanged = f.IsEditFields()
                                         f.FTName.Text = "Segedínský guláš"
                                         mChanged = f.IsEditFields()
+                                        ' Řádek kroku přidaný na kartě Obrázky jde vybrat.
+                                        f.ToolStripButton10.PerformClick()
+                                        mStepEntered = Record.Exception(Sub() f.FGridProcedures.CurrentCell = f.FGridProcedures.Item(0, 0))
                                         f.FBOK.PerformClick()
                                     End Sub
         AddHandler Application.Idle, mIdle
@@ -138,6 +142,7 @@ Public Class RecipeTests
 
         Assert.False(mUnchanged)
         Assert.True(mChanged)
+        Assert.Null(mStepEntered)
         Assert.Equal("Segedínský guláš", Field("rName", mID))
         Assert.Equal(mID & ".jpg", Field("rPicture", mID))
         Assert.Equal(mDate, Field("rDate", mID))
