@@ -5,7 +5,7 @@ Imports ICSharpCode.SharpZipLib.Zip
 
 Public Class FGenerateRecipePack
 
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
     Private Sub Button_Generate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Generate.Click
 
@@ -85,7 +85,7 @@ Public Class FGenerateRecipePack
                 End If
 
                 'Zapsat informace o balíku na web
-                If Not SendHttp("http://www.recipe-portal.example/ek_recpack.php?ekpsswd=YOUR_PASSWORD&recpack_name=" & mNamePack & "&recpack_note=" & Text_Note.Text & "&recpack_public=" & mCInt(Text_IsPublic.Checked) & "&recpack_size=" & System.Math.Round(mPackSize.Length / 1024, 0) & " kB" & "&recpack_datepublic=" & Format(Text_Date.Value, "yyyyMMdd") & "&recpack_countrecipe=" & mCountRecipes, "OK") Then
+                If Not SendHttp("http://www.recipe-portal.example/ek_recpack.php?ekpsswd=YOUR_PASSWORD&recpack_name=" & mNamePack & "&recpack_note=" & Uri.EscapeDataString(Text_Note.Text) & "&recpack_public=" & mCInt(Text_IsPublic.Checked) & "&recpack_size=" & System.Math.Round(mPackSize.Length / 1024, 0) & " kB" & "&recpack_datepublic=" & Format(Text_Date.Value, "yyyyMMdd") & "&recpack_countrecipe=" & mCountRecipes, "OK") Then
                     MsgBox("Chyba odeslání na WWW" & vbCrLf & "http://www.recipe-portal.example/ek_recpack.php?ekpsswd=YOUR_PASSWORD&recpack_name=" & mNamePack & "&recpack_note=" & Text_Note.Text & "&recpack_public=" & mCInt(Text_IsPublic.Checked) & "&recpack_size=" & System.Math.Round(mPackSize.Length / 1024, 0) & " kB" & "&recpack_datepublic=" & Format(Text_Date.Value, "yyyyMMdd") & "&recpack_countrecipe=" & mCountRecipes)
                 End If
 
@@ -143,8 +143,9 @@ Public Class FGenerateRecipePack
         Dim mWherePack As String
         Dim mDate3, mDate4 As Date
         Dim mDateCorrect As String
+        Dim mCountRec As Integer
 
-        Const pPath As String = "h:\Temp\Project\eKucharka\bin\Debug\Sendrecipes"
+        Dim pPath As String = App.Path & "\Sendrecipes"
 
         'Vytvoření eCF
         If mNamePack = "*" Then
@@ -155,6 +156,12 @@ Public Class FGenerateRecipePack
         End If
         mResult = eExportECF(pPath, mNamePack, "", "", True, mWherePack, False, True, True) 'Bez hesla
         If mResult = "True" Then
+            'Add File to FTP
+            If Not UploadFTP(pPath & "\" & mNamePack & ".xml", "") Then
+                MsgBox("Chyba při uloadingu")
+                Exit Sub
+            End If
+            mCountRec = SelectSQL(Replace(mWherePack, "SELECT rID", "SELECT count(*)"))
             'UPDATE: Update DB WWWAdminSend
             If mNamePack = "*" Then
                 ' Flags are set only after the export succeeded, so a failed export is picked up
@@ -163,8 +170,6 @@ Public Class FGenerateRecipePack
             Else
                 ExecuteSQL("UPDATE Recipe SET rAdminWebSending = 1 WHERE rPack = " & SaveField(mNamePack, 0), "")
             End If
-            'Add File to FTP
-            UploadFTP(pPath & "\" & mNamePack & ".xml", "")
             'Add query
             'DATE:
             mDate3 = Microsoft.VisualBasic.Strings.Right(mNamePack, 2) & "." & Mid(mNamePack, 5, 2) & "." & Microsoft.VisualBasic.Strings.Left(mNamePack, 4)
@@ -174,7 +179,7 @@ Public Class FGenerateRecipePack
             mDateCorrect = Format(mDate4, "yyyyMMdd")
 
             'WEBQuery
-            If Not SendHttp("http://www.recipe-portal.example/nk_loadxml.php?xmlfile=" & mNamePack & ".xml&pubdat=" & mDateCorrect & "&ispub=1" & "&countrec=" & Text_CountRecipes.Value, "OK") Then
+            If Not SendHttp("http://www.recipe-portal.example/nk_loadxml.php?xmlfile=" & mNamePack & ".xml&pubdat=" & mDateCorrect & "&ispub=1" & "&countrec=" & mCountRec, "OK") Then
                 MsgBox("Chyba odeslání na WWW" & vbCrLf & "http://www.recipe-portal.example/nk_loadxml.php?xmlfile=" & mNamePack & ".xml&pubdat=" & mDateCorrect & "&ispub=1")
             End If
 
@@ -213,7 +218,7 @@ Public Class FGenerateRecipePack
         FInfo.FProgress.Value = 0
         FInfo.Show()
         ' UBound is count minus one, matching the last loop index.
-        FInfo.FProgress.Maximum = UBound(msPictures)
+        FInfo.FProgress.Maximum = Math.Max(UBound(msPictures), 0)
         FInfo.FInfoText.Text = "Probíhá oprava obrázků ..."
         FInfo.Refresh()
         For i = 0 To UBound(msPictures)
