@@ -152,6 +152,7 @@ Public Class FLocalizeApp
                     ' from Czech with every "&" removed.
                     If FGridLocalize.Item(0, i).Style.BackColor = Color.PeachPuff Then
                         FGridLocalize.Item(1, i).Value = mTranslateText(ReplacedString(FGridLocalize.Item(2, i).Value, "&", ""), "czech", Combo_Language.Text)
+                        mUseEdit = True
                     End If
                     InfoRepainted(i)
                 Next
