@@ -32,13 +32,13 @@ Partial Public Class FMain
         Next
 
         If mCount = 0 Then
-            FTInfo2.Text = Lng("MAI00143") & " " & i & " " & LCase(mConvertWord(FGrid.RowCount - 1, "MAI00146", "MAI00145", "MAI00144")) ' "Zobrazeno"
+            FTInfo2.Text = Lng("MAI00143") & " " & i & " " & LCase(mConvertWord(FGrid.RowCount, "MAI00146", "MAI00145", "MAI00144")) ' "Zobrazeno"
             FTInfo2.Refresh()
             Exit Sub
         End If
 
         mAll = mCount
-        FTInfo2.Text = Lng("MAI00143") & " " & i & " " & LCase(mConvertWord(FGrid.RowCount - 1, "MAI00146", "MAI00145", "MAI00144")) & " (" & LCase(Lng("MAI00112")) & ": " & mAll & ")" ' "Zobrazeno"
+        FTInfo2.Text = Lng("MAI00143") & " " & i & " " & LCase(mConvertWord(FGrid.RowCount, "MAI00146", "MAI00145", "MAI00144")) & " (" & LCase(Lng("MAI00112")) & ": " & mAll & ")" ' "Zobrazeno"
         FTInfo2.Refresh()
 
     End Sub
@@ -232,7 +232,13 @@ Partial Public Class FMain
         ' While NoAutoChange is set, height changes made by code are not saved to HeightRows or
         ' spread to other rows.
         Main.App.HeightRows = e.Row.Height
-        ChangeRowsHeight()
+        Main.NoAutoChange = True
+        Try
+            FGrid.Rows(0).Height = e.Row.Height
+            ChangeRowsHeight()
+        Finally
+            Main.NoAutoChange = False
+        End Try
 
     End Sub
 
@@ -458,12 +464,14 @@ Partial Public Class FMain
         Dim mDataRead1 As OleDb.OleDbDataReader
         Dim mDataRead2 As OleDb.OleDbDataReader
         Dim mConnect As New OleDb.OleDbConnection(Main.ConnString)
+        Dim mConnect2 As New OleDb.OleDbConnection(Main.ConnString)
         Dim mOleDbDataAdapter As New OleDb.OleDbDataAdapter
         Dim mText As String
         Dim mSpanMenu As String
         Dim mBodyMenu As Boolean
 
         mConnect.Open()
+        mConnect2.Open()
 
         'punto nejvyssi               
         mOleDbDataAdapter.SelectCommand = New OleDb.OleDbCommand("SELECT A.rCategory, A.rID FROM Category A WHERE A.rParent_ID=0 ORDER BY A.rPositions;", mConnect)
@@ -484,13 +492,13 @@ Partial Public Class FMain
                 mSpanMenu = mSpanMenu & "<br>" & vbLf
                 ' The backslashes and doubled quotes make this a PHP string literal that echoes
                 ' the link, with $nk_sort spliced in.
-                mSpanMenu = mSpanMenu & "<a href=\""recipe.php?category=" & mDataRead1(1).ToString & "&sort="" . $nk_sort . ""\"">" & Lng(mDataRead1(0).ToString) & "</a></li>" & vbLf
+                mSpanMenu = mSpanMenu & "<?php echo(""<a href=\""recipe.php?category=" & mDataRead1(1).ToString & "&sort="" . $nk_sort . ""\"">" & Lng(mDataRead1(0).ToString) & "</a>""); ?></li>" & vbLf
                 mSpanMenu = mSpanMenu & "</ul>" & vbLf
                 mBodyMenu = False
 
             Else
 
-                mSpanMenu = mSpanMenu & "<a class=""menul"" href=""recipe.php?menu=" & mDataRead1(1).ToString & "&sort= . $nk_sort . """"><h4>" & Lng(mDataRead1(0).ToString) & "</h4></a>" & vbLf
+                mSpanMenu = mSpanMenu & "<?php echo(""<a class=\""menul\"" href=\""recipe.php?menu=" & mDataRead1(1).ToString & "&sort="" . $nk_sort . ""\""><h4>" & Lng(mDataRead1(0).ToString) & "</h4></a>""); ?>" & vbLf
                 mSpanMenu = mSpanMenu & "<?php" & vbLf
                 mSpanMenu = mSpanMenu & "if ($nk_category==" & mDataRead1(1).ToString & " ){echo(""<div class=\""blockshow\"">"");}" & vbLf
                 mSpanMenu = mSpanMenu & "else{echo(""<div class=\""blockhide\"">"");}" & vbLf
@@ -500,7 +508,7 @@ Partial Public Class FMain
             End If
 
             'vedlejsi
-            mOleDbDataAdapter.SelectCommand = New OleDb.OleDbCommand("SELECT A.rCategory, A.rID FROM Category A WHERE A.rParent_ID=? ORDER BY A.rPositions;", mConnect)
+            mOleDbDataAdapter.SelectCommand = New OleDb.OleDbCommand("SELECT A.rCategory, A.rID FROM Category A WHERE A.rParent_ID=? ORDER BY A.rPositions;", mConnect2)
             ' OLE DB binds parameters by position to the "?" markers, so the name given here is
             ' not used for matching.
             mOleDbDataAdapter.SelectCommand.Parameters.AddWithValue("rParent_ID", mDataRead1(1))
@@ -513,6 +521,7 @@ Partial Public Class FMain
                 mSpanMenu = mSpanMenu & "</ul>" & vbLf
 
             End While
+            mDataRead2.Close()
 
             If mBodyMenu Then
                 mSpanMenu = mSpanMenu & "</div>" & vbLf
@@ -522,6 +531,7 @@ Partial Public Class FMain
 
         End While
 
+        mDataRead1.Close()
         ' The generated menu is only shown in a message box, not saved.
         MsgBox(mSpanMenu)
 
@@ -536,6 +546,9 @@ Partial Public Class FMain
             mText = mText & "elseif ($mCislo==""" & mDataRead1(1).ToString & """){return """ & LCase(Lng(mDataRead1(0).ToString)) & """;}" & vbLf
         End While
         MsgBox(mText)
+        mDataRead1.Close()
+        mConnect2.Close()
+        mConnect.Close()
 
 
         mDataRead2 = Nothing
