@@ -208,6 +208,7 @@ Partial Public Class FMain
                 End If
             End If
         End If
+        fm.Dispose()
         fm = Nothing
     End Sub
 
@@ -376,6 +377,7 @@ Partial Public Class FMain
 
                 Catch ex As Exception
                     FEditRecipe.Close()
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, Lng("ERR00011"))
                 End Try
 
             End If
