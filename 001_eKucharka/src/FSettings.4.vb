@@ -128,12 +128,14 @@ Partial Public Class FSettings
                         ' replaced. An open connection could keep the file in use and make the
                         ' delete fail.
                         CloseSQLConnection()
-                        If File.Exists(App.Path & "\data.dnk") Then
-                            File.Delete(App.Path & "\data.dnk")
+                        Dim dbFile As String = App.Path & "\data.dnk"
+                        If App.EKAdmin = True Then dbFile = App.Path & "\NK_data.dnk"
+                        If File.Exists(dbFile) Then
+                            File.Delete(dbFile)
                         End If
-                        ' File.Copy is called without overwrite, so the existing data.dnk must be
+                        ' File.Copy is called without overwrite, so the existing database file must be
                         ' deleted first or the copy throws.
-                        File.Copy(OpenFileDialog.FileName, App.Path & "\data.dnk")
+                        File.Copy(OpenFileDialog.FileName, dbFile)
                         ' The INI flag is written before Restart, so the restarted instance sees
                         ' it when it starts.
                         SetINIFile(App.Path & "\eKucharka.ini", "databaseupdate", "1")
