@@ -43,18 +43,20 @@ Module Firebird
                 sb.ServerType = ServerType
                 sb.Dialect = 3
                 myDataSet.Locale = Globalization.CultureInfo.InvariantCulture
+                Dim newTarget As Boolean = myConnection.ConnectionString <> sb.ToString
                 myConnection.ConnectionString = sb.ToString
                 If sb IsNot Nothing Then sb = Nothing
 
                 myConnection.Open()
-                ' Runs only when the connection was just opened, so all tables are dropped and
-                ' table indexes start again from 0.
-                myDataSet.Reset()
+                ' Runs only when the connection was just opened with different settings, so all
+                ' tables are dropped and table indexes start again from 0.
+                If newTarget Then myDataSet.Reset()
             End If
             Return (True)
 
         Catch ex As Exception
-            ' Callers see only False, and the cause of the failure is not kept.
+            ' The cause is shown to the user, and callers see only False.
+            MessageBox.Show("An error has occured!" & vbNewLine & vbNewLine & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return (False)
         End Try
     End Function
@@ -99,7 +101,10 @@ Module Firebird
             myDataSet.Dispose()
             myDataSet = Nothing
         End If
-        If Not myConnection Is Nothing Then myConnection = Nothing
+        If Not myConnection Is Nothing Then
+            myConnection.Dispose()
+            myConnection = Nothing
+        End If
         ' Every member is left Nothing, so none of the other functions here can work after this
         ' call.
         myCellCollection = Nothing
@@ -133,8 +138,9 @@ Module Firebird
 
         If OpenSQLConnection() Then
             Dim myCommand As New FbCommand(sSQL, myConnection)
+            Dim myReader As FbDataReader = Nothing
             Try
-                Dim myReader As FbDataReader = myCommand.ExecuteReader
+                myReader = myCommand.ExecuteReader
                 ' myControl is late-bound and must have an Items collection. Col is zero-based.
                 myControl.Items.Clear()
                 Do While myReader.Read
@@ -149,6 +155,7 @@ Module Firebird
                 MessageBox.Show("An error has occured!" & vbNewLine & vbNewLine & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 StreamDataIntoControl = False
             Finally
+                If Not myReader Is Nothing Then myReader.Close()
                 If Disconnect Then CloseSQLConnection()
                 If Not myCommand Is Nothing Then myCommand.Dispose()
                 myCommand = Nothing
@@ -201,6 +208,7 @@ Module Firebird
         myChanges = myDataSet.Tables(TableIndex).GetChanges(State)
 
         Try
+            If myChanges Is Nothing Then Return (True)
             '// Insert a new command depending on User request
             Select Case State
                 Case DataRowState.Added
@@ -211,9 +219,11 @@ Module Firebird
                     myDataAdapter(TableIndex).UpdateCommand = myCommand.GetUpdateCommand
             End Select
             myDataAdapter(TableIndex).Update(myChanges)
-            ' Runs on the whole table, so rows pending in other states are also marked unchanged
-            ' and will not be sent by a later call.
-            myDataSet.Tables(TableIndex).AcceptChanges()
+            ' Runs only on rows in the requested state, so rows pending in other states are kept
+            ' for a later call.
+            For Each myRow As DataRow In myDataSet.Tables(TableIndex).Select("", "", CType(State, DataViewRowState))
+                myRow.AcceptChanges()
+            Next
 
             UpdateTableRecords = True
         Catch ex As Exception
@@ -424,7 +434,7 @@ Module Firebird
     End Function
     '-------------------------------------------------------------------------------
     Public Function SelectSQLArrayExpanded(ByVal mSQLSelect As String) As String(,)
-        ' Counts the selected columns from the statement text, so it must start with "SELECT " and
+        ' Sizes the grid first from the statement text, so it must start with "SELECT " and
         ' contain an upper-case FROM. For "SELECT a, b FROM t", InStr gives 13, Left keeps 11
         ' characters, Right drops the first 7 to leave "a, b", and Split yields UBound 1.
         Dim i As Integer = InStr(mSQLSelect, "FROM")
@@ -440,15 +450,17 @@ Module Firebird
 
             If Strings.Right(mSQLSelect, 1) <> ";" Then mSQLSelect = mSQLSelect & ";"
             Dim myCommand As New FbCommand(mSQLSelect, myConnection)
+            Dim myReader As FbDataReader = Nothing
             Try
-                Dim myReader As FbDataReader = myCommand.ExecuteReader
+                myReader = myCommand.ExecuteReader
+                i = myReader.FieldCount - 1
+                ReDim j(i, 0)
                 ' Starts at -1 so the first row read lands at index 0.
                 Dim cnt As Long = -1
                 Do While myReader.Read
                     cnt = cnt + 1
                     ReDim Preserve j(i, cnt)
-                    ' A reader with more fields than the commas counted overruns j, and the Catch
-                    ' then returns the empty grid.
+                    ' j has one column per reader field, as sized after ExecuteReader.
                     For ri As Integer = 0 To myReader.FieldCount - 1
                         j(ri, cnt) = ReplacedString(Trim(myReader.Item(ri).ToString), "¯", "'")
                     Next
@@ -460,6 +472,7 @@ Module Firebird
             Catch ex As Exception
                 ReDim j(i, 0)
             Finally
+                If Not myReader Is Nothing Then myReader.Close()
                 If Not myCommand Is Nothing Then myCommand.Dispose()
                 myCommand = Nothing
             End Try
