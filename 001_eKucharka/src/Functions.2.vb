@@ -29,6 +29,7 @@ Partial Module Functions
         PomRadek = ""
         ' Clearing here makes the error check at the end reflect only this call.
         Err.Clear()
+        On Error Resume Next
 
         ' An empty IDRecipe keeps whatever recipe is already cached, so view and print tokens of
         ' one page can pass "" after the first call.
