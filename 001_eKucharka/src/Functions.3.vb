@@ -309,7 +309,7 @@ Partial Module Functions
                     ' mezera - určuje konec hledání následujícího celého slova
                     If KonecF Then
                         ArrYear(0, LenCount) = ArrYear(0, LenCount) & Ret2
-                    Else
+                    ElseIf Not mNovyString Then
                         mNovyString = True
                         LenCount = LenCount + 1
                     End If

@@ -145,7 +145,7 @@ Public Class ListTests
         Raise(f.FTHledejText, "OnKeyUp", New KeyEventArgs(Keys.Enter))
         Assert.Equal("Bramborová polévka, Vařené brambory", Names(f))
         Assert.Equal("A.rIsErrorRecipe=0", Main.App.DefaultOmezeni)
-        For Each s In {"""Vařené brambory""|Vařené brambory", "sůl -máslo|Bramborová polévka"}
+        For Each s In {"""Vařené brambory""|Vařené brambory", "sůl -máslo|Bramborová polévka", "sůl  máslo|Vařené brambory"}
             f.FTHledejText.Text = s.Split("|"c)(0)
             Raise(f.FBHledej, "OnClick", EventArgs.Empty)
             Assert.Equal(s, f.FTHledejText.Text & "|" & Names(f))
