@@ -191,7 +191,11 @@ Partial Module Functions
                 obrBitmapOut = New Bitmap(CInt(obrBitmap.Width * sngRatio), CInt(obrBitmap.Height * sngRatio))
                 grBitmap = Graphics.FromImage(obrBitmapOut)
                 grBitmap.DrawImage(obrBitmap, 0, 0, obrBitmapOut.Width + 1, obrBitmapOut.Height + 1)
+                grBitmap.Dispose()
+                obrBitmap.Dispose()
+                Dim mOldImage As Image = mPicture.Image
                 mPicture.Image = obrBitmapOut
+                mOldImage.Dispose()
             End If
         End If
 
@@ -303,7 +307,7 @@ Chyba:
 
         Try
             '' Kontrola a vymazání adresáře pro rozbalení
-            If Dir(App.Path & mUnzipPath) <> "" Then ClearDirectory(App.Path & mUnzipPath)
+            If Dir(App.Path & mUnzipPath & "\*.*") <> "" Then ClearDirectory(App.Path & mUnzipPath)
             ' The three subfolders are removed recursively, so content from an earlier extraction
             ' does not mix with the new one.
             If System.IO.Directory.Exists(App.Path & mUnzipPath & "\Author") Then System.IO.Directory.Delete(App.Path & mUnzipPath & "\Author", True)
