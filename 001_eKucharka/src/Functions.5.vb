@@ -128,7 +128,7 @@ Partial Module Functions
                     End If
                 Else
                     For yy = 0 To m
-                        mIngredients(i).Text = mIngredients(i).Text & " " & xx(yy)
+                        If yy <> m - 2 Then mIngredients(i).Text = mIngredients(i).Text & " " & xx(yy)
                     Next
                 End If
             Else

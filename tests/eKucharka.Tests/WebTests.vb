@@ -122,7 +122,7 @@ Public Class WebTests
         NacteniKategorie(f.FTCategory, False)
         f.FTCategory.SelectedIndex = 1
         CashRecipeImportHtml.Name = "Svíčková"
-        CashRecipeImportHtml.Ingredients_ = eReformatIngredients("500 g hovězí" & vbCrLf & "2 ks mrkev", CashRecipeImportHtml.Ingredients_)
+        CashRecipeImportHtml.Ingredients_ = eReformatIngredients("500 g hovězí" & vbCrLf & "2 ks mrkev" & vbCrLf & "vejce 2 velká čerstvá", CashRecipeImportHtml.Ingredients_)
         CashRecipeImportHtml.Procedure = "Maso opečeme."
         CashRecipeImportHtml.Time = 90
         CashRecipeImportHtml.BodyCount = 4
@@ -133,7 +133,7 @@ Public Class WebTests
     Private Sub AssertSaved(ByVal mCategory As String)
         Dim r = Firebird.SelectSQLArrayExpanded("SELECT rName, rCategory_ID, rProcedure, rTime, rBodyCount, rWww, rID FROM Recipe")
         Assert.Equal({"Svíčková", mCategory, "Maso opečeme.", "90", "4", "http://www.recepty.cz/svickova"}, {r(0, 0), r(1, 0), r(2, 0), r(3, 0), r(4, 0), r(5, 0)})
-        Assert.Equal({"hovězí", "mrkev"}, SelectSQLArray("SELECT rCaption FROM Ingredients WHERE rRecipe_ID = '" & r(6, 0) & "' ORDER BY rList"))
+        Assert.Equal({"hovězí", "mrkev", "vejce velká čerstvá"}, SelectSQLArray("SELECT rCaption FROM Ingredients WHERE rRecipe_ID = '" & r(6, 0) & "' ORDER BY rList"))
         ' Po uložení je import vyprázdněný (FEditRecipe volá ClearRecipeImportFMain).
         Assert.Null(CashRecipeImportHtml.Name)
     End Sub
