@@ -73,7 +73,7 @@ Partial Module Functions
         If Not (m_Recipe.PictureAuthor = "") Then
             If IO.File.Exists(App.Path & "\" & App.PicturesPath & "\Author\" & m_Recipe.PictureAuthor) Then
                 ' Author pictures go to Temp\Tmp1\Author in both modes.
-                IO.File.Copy(App.Path & "\" & App.PicturesPath & "\Author\" & m_Recipe.PictureAuthor, App.Path & "\Temp\Tmp1\Author\" & m_Recipe.PictureAuthor)
+                IO.File.Copy(App.Path & "\" & App.PicturesPath & "\Author\" & m_Recipe.PictureAuthor, App.Path & "\Temp\Tmp1\Author\" & m_Recipe.PictureAuthor, True)
             End If
         End If
 
@@ -100,7 +100,7 @@ Partial Module Functions
                 'prenos fotografii ingredience
                 If Not (m_Recipe.Ingredients_(i).Picture = "") Then
                     If IO.File.Exists(App.Path & "\" & App.PicturesPath & "\Ingredient\" & m_Recipe.Ingredients_(i).Picture) Then
-                        IO.File.Copy(App.Path & "\" & App.PicturesPath & "\Ingredient\" & m_Recipe.Ingredients_(i).Picture, App.Path & "\Temp\Tmp1\Ingredient\" & m_Recipe.Ingredients_(i).Picture)
+                        IO.File.Copy(App.Path & "\" & App.PicturesPath & "\Ingredient\" & m_Recipe.Ingredients_(i).Picture, App.Path & "\Temp\Tmp1\Ingredient\" & m_Recipe.Ingredients_(i).Picture, True)
                     End If
                 End If
             Next
@@ -167,7 +167,7 @@ Partial Module Functions
             If m_Recipe.Ingredients_(i).IsTitle Then
                 mIngredients &= "<b>" & m_Recipe.Ingredients_(i).Text & "</b><br>"
             Else
-                If m_Recipe.Ingredients_(i).Quantity = "0" Then m_Recipe.Ingredients_(i).Quantity = 0
+                If m_Recipe.Ingredients_(i).Quantity = "0" Then m_Recipe.Ingredients_(i).Quantity = ""
                 mIngredients &= Trim(m_Recipe.Ingredients_(i).Quantity & " " & m_Recipe.Ingredients_(i).Unit & " " & m_Recipe.Ingredients_(i).Text) & "<br>"
             End If
         Next
@@ -330,7 +330,7 @@ Partial Module Functions
                 'NACTENI CHYBOVYCH RECEPTU -------------
                 If ExportErrorRecipes And Not (mLimitExport) Then
                     ' -- pøesunout chybové recepty do ecd nebo ecf
-                    mRecipe = Firebird.SelectSQLArray("SELECT rID FROM Recipe WHERE rErrorSending = 1")
+                    mRecipe = Firebird.SelectSQLArray("SELECT rID FROM Recipe WHERE rErrorSending = 1 AND (rTemp is NULL OR rTemp = 'RP" & mExportCount & "')")
                     mXML_Output = mXML_Output & "<CookErorRecipes>"
                     For mX = 0 To UBound(mRecipe) 'nacteni receptu
                         ' Error recipes count toward mCount, so a batch holding only error recipes
