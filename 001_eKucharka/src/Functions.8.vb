@@ -71,7 +71,7 @@ Partial Module Functions
                 For i = 0 To UBound(mPicturesFile)
                     If (Trim(mPicturesFile(i)) <> "") Then
                         If (System.IO.File.Exists(mPicturesFile(i))) Then
-                            System.IO.File.Copy(mPicturesFile(i), Main.App.Path & "\Temp\Tmp1\" & mFileSuck(mPicturesFile(i)))
+                            System.IO.File.Copy(mPicturesFile(i), Main.App.Path & "\Temp\Tmp1\" & mFileSuck(mPicturesFile(i)), True)
                         End If
                     End If
                 Next i
@@ -143,9 +143,12 @@ Partial Module Functions
             m_SmtpClient.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
             m_SmtpClient.EnableSsl = False
 
-            m_SmtpClient.Send(m_Message)
-
-            m_Message.Dispose()
+            Try
+                m_SmtpClient.Send(m_Message)
+            Finally
+                m_Message.Dispose()
+                m_SmtpClient.Dispose()
+            End Try
 
             mSendMail = True
         Catch ex As Exception
@@ -172,6 +175,7 @@ Partial Module Functions
         Dim mCounter As Integer = 1
         Dim mFileList As String
         Dim mFileUnZip As String
+        Dim mErrorPackBefore As Integer
 
         Dim mRecipeCook() As String
 
@@ -183,6 +187,7 @@ Partial Module Functions
         mErrorNoAccessPackRecipes = 0
         mDuplicityRecipes = 0
         mDuplicityPack = 0
+        mErrorPackRecipe = 0
 
         If System.IO.Directory.Exists(Main.App.Path & "\New_recipes") Then
             If Dir$(Main.App.Path & "\New_recipes\*.ecf") <> "" Then
@@ -190,6 +195,7 @@ Partial Module Functions
                 mRecipeCook = System.IO.Directory.GetFiles(Main.App.Path & "\New_recipes")
                 LogText = ""
                 For i = 0 To UBound(mRecipeCook)
+                    mErrorPackBefore = mErrorPackRecipe
                     If LCase(Microsoft.VisualBasic.Right(mRecipeCook(i), 4)) = ".ecf" Then
                         mFileList = Firebird.SelectSQL("SELECT rName FROM DownloadedPacks WHERE rName = '" & Replace(mFileSuck(mRecipeCook(i)), "'", "''") & "'")
                         If mFileList = "" Then
@@ -209,7 +215,7 @@ Partial Module Functions
                                         mErrorNoAccessPackRecipes = mErrorNoAccessPackRecipes + mErrorNotAccessPackRecipes
                                         mDuplicityRecipes = mDuplicityRecipes + mDuplicityRecipesTMP
 
-                                        If (mOkRecipesTmp > 0 Or mChangeRecipesTmp > 0 Or mNoChangeRecipes > 0) And (mErrorPackRecipe = 0) Then
+                                        If (mOkRecipesTmp > 0 Or mChangeRecipesTmp > 0 Or mNoChangeRecipesTmp > 0) And (mErrorPackRecipe = mErrorPackBefore) Then
 
                                             ' Přidání pokrmů a vložení do databáze
                                             Dim mMainFolder As String
@@ -256,6 +262,7 @@ Partial Module Functions
                     End If
                     My.Computer.FileSystem.WriteAllText(Main.App.Path & "\errorlog.log", LogText, False, Main.EncodeWin)
                 End If
+                eImportPackage = True
             End If
         End If
 
@@ -320,7 +327,7 @@ Partial Module Functions
                 'INSERT recepty
                 mOldFolder = RemoveLastSeparator(EcfFile, mFileSuck(EcfFile))
 
-                mTextLogging = mTextLogging & LogText & "(" & CStr(Now()) & ")Načítání XML - hlavička"
+                mTextLogging = mTextLogging & "(" & CStr(Now()) & ")Načítání XML - hlavička"
                 'Nacitani hlavicky
                 Dim hoXML As System.Xml.XmlNode
                 For Each hoXML In eXML.SelectNodes("/ECF/Caption")
@@ -345,7 +352,7 @@ Partial Module Functions
                 ReDim mRecipeHeadingKey(0)
                 ReDim mDateVersionKey(0)
 
-                mTextLogging = mTextLogging & LogText & "(" & CStr(Now()) & ")" & "Načítání XML - recepty" & vbNewLine
+                mTextLogging = mTextLogging & "(" & CStr(Now()) & ")" & "Načítání XML - recepty" & vbNewLine
 
                 'Nacitani receptu
                 For Each NaStranceXML As System.Xml.XmlNode In eXML.SelectNodes("/ECF/CookRecipes/Recipe")
@@ -405,7 +412,7 @@ Partial Module Functions
                     ReDim mIngredientRecipeKey(0)
                     ReDim mIngredientFromNewFile(7, 0)
 
-                    mTextLogging = mTextLogging & LogText & "(" & CStr(Now()) & ")" & "Načítání XML - ingredience receptů"
+                    mTextLogging = mTextLogging & "(" & CStr(Now()) & ")" & "Načítání XML - ingredience receptů"
                     For Each mIngredients As System.Xml.XmlNode In NaStranceXML.SelectNodes("Ingredients")
 
                         NaStrance = NaStrance + 1
@@ -424,7 +431,7 @@ Partial Module Functions
 
                     mTextLogging = mTextLogging & "....OK" & vbNewLine
 
-                    mTextLogging = mTextLogging & LogText & "(" & CStr(Now()) & ")" & "Načítání XML - ukládání receptů"
+                    mTextLogging = mTextLogging & "(" & CStr(Now()) & ")" & "Načítání XML - ukládání receptů"
                     'Generovani dalsiho receptu
                     If eExistRecipe(mName, mProcedure, False, mIDMain) Then
                         mSaveRecipe = eQuickSaveRecipe(mIDMain, mRecipeHeadingKey, mDateVersionKey, mIngredientRecipeKey, mIngredientFromNewFile, mRecipePackName, True, mIDCategory)
@@ -449,7 +456,7 @@ Partial Module Functions
                             ErrorIportedRecipes = ErrorIportedRecipes + 1
 
                         Case 4 'Chyba heslo
-                            NoChangedRecipes = NoChangedRecipes + 1
+                            ErrorPasswordRecipe = ErrorPasswordRecipe + 1
 
                         Case 5 'duplicita pokrmu
                             mDuplicityRecipes = mDuplicityRecipes + 1
