@@ -46,7 +46,7 @@ Partial Module Functions
         Dim Saved As Integer
         Dim PackID As String
 
-        ' Nothing below sets the result to False.
+        ' Set to False below only when the file is not an ECF file.
         eImportRecipeFile18 = True
         ChangedRecipes = 0
         ImportedRecipes = 0
@@ -119,7 +119,7 @@ Partial Module Functions
                             Ingredi(5, i) = Recipes(c).Ingredients_(i).Unit
                         Next i
 
-                        Saved = eQuickSaveRecipe(DetailRecipe(0), dListA, DetailRecipe, dListP, _
+                        Saved = eQuickSaveRecipe(DetailRecipe(0), dListA, DetailRecipe, dListI, _
                                 Ingredi, "", False, "")
                         ' Any result other than 0 to 3 is counted nowhere.
                         Select Case Saved
@@ -141,6 +141,8 @@ Partial Module Functions
                 End If
             Next f
 
+        Else
+            eImportRecipeFile18 = False
         End If
     End Function
 
@@ -260,12 +262,13 @@ Partial Module Functions
         ' The separator holds its own quotes, and records end with quote, new line, quote, so
         ' within a file only fields inside a record are split here. Fifteen-field records give
         ' UBound = 14 × records, so two records give 28 and 28 / 14 = 2 exactly. When both checks
-        ' divide exactly, the sixteen-field layout wins. When neither does, mNumbersFields stays 0
+        ' divide exactly, the sixteen-field layout wins unless field 15 of the first record already
+        ' holds a record break. When neither does, mNumbersFields stays 0
         ' and field 15 is taken whole.
         If UBound(Columns) / 14 = CInt(UBound(Columns) / 14) Then
             mNumbersFields = 15
         End If
-        If UBound(Columns) / 15 = CInt(UBound(Columns) / 15) Then
+        If UBound(Columns) / 15 = CInt(UBound(Columns) / 15) AndAlso Not (mNumbersFields = 15 AndAlso UBound(Columns) >= 14 AndAlso InStr(Columns(14), Chr(34) & vbNewLine & Chr(34)) > 0) Then
             mNumbersFields = 16
         End If
 
@@ -393,13 +396,13 @@ Partial Module Functions
 
         mReturn(0) = ""
         mReturn(1) = ""
-        ' Part 0 rejoins every piece but the last, each followed by the separator, and part 1 is
+        ' Part 0 rejoins every piece but the last, joined by the separator, and part 1 is
         ' the text after the last separator. With one separator, the two pieces are returned as
         ' they are. With none, both parts hold the whole text.
         If UBound(mSplit) > 1 Then
             ' Zkonstruuje pole
             For i = 0 To UBound(mSplit) - 1
-                mReturn(0) &= mSplit(i) & mSeparator
+                mReturn(0) &= mSplit(i) & IIf(i < UBound(mSplit) - 1, mSeparator, "")
             Next i
         Else
             ' Pokud se nepodari vyparsovat vrati split o poctu sloupcu 1
