@@ -104,6 +104,10 @@ Module UpdateDatabase
                         If mVersion > App.DataVersion Then
                             MsgBox(Lng("DAT00010") & "!" & vbCrLf & Lng("DAT00011") & "." & vbCrLf & vbCrLf & Lng("DAT00012") & ": " & "http://www.recipes-download.example/update", MsgBoxStyle.Critical, Lng("ERR00011"))
                             NoError = False
+                            CloseSQLConnection()
+                            File.Delete(App.Path & "\data.dnk")
+                            File.Move(App.Path & "\Temp\Tmp1\data.dnk", App.Path & "\data.dnk")
+                            .Close()
                             Exit Function
                         End If
                 End Select

@@ -54,9 +54,10 @@ Public Class UpgradeTests
     End Sub
 
     ''' <summary>
-    ''' A Firebird data.dnk older than version 20 is refused: after the dated backup the user's file
-    ''' goes back in place with its recipe, calendar entry and shopping list. Versions 20 to 22 are
-    ''' read through OLE DB (Access), which Mono lacks; from 23 on nothing is copied.
+    ''' A Firebird data.dnk older than version 20, or newer than the program's, is refused: after the
+    ''' dated backup the user's file goes back in place with its recipe, calendar entry and shopping
+    ''' list. Versions 20 to 22 are read through OLE DB (Access), which Mono lacks; from 23 on nothing
+    ''' is copied.
     ''' </summary>
     <Fact>
     Public Sub Upgrade_PrilisStaraDatabazeSeOdmitneAVratiSe()
@@ -74,7 +75,22 @@ Public Class UpgradeTests
         Sql("UPDATE Settings SET ValueN = @p0 WHERE NameN = 'eDataVersion'", "19")
         Assert.True(IsUpdatedDatabase())
 
-        ' As PripojeniTabulky: update mode, then MojeTrida.ZahajeniUpdate on its own thread.
+        Assert.Equal({CStr(Lng("DAT00008")), CStr(Lng("ERR00028"))}, Upgrade())
+        Assert.Single(Directory.GetFiles(Main.App.Path & "\Backup", "*.dnk"))
+        Assert.Equal("19", SelectSQL("SELECT ValueN FROM Settings WHERE NameN = 'eDataVersion'"))
+        Assert.Equal("Koláč", SelectSQL("SELECT rName FROM Recipe WHERE rID = 'R1'"))
+        Assert.Equal("R1", SelectSQL("SELECT rParentID FROM Callendar WHERE rID = 1"))
+        Assert.Equal("Nákup", SelectSQL("SELECT rName FROM ShoppingList WHERE rID = 1"))
+        Assert.Equal("1", GetINIFile(Main.App.Path & "\eKucharka.ini", "databaseupdate", ""))
+
+        ' A file from a newer program goes back in place too.
+        Sql("UPDATE Settings SET ValueN = @p0 WHERE NameN = 'eDataVersion'", CStr(Main.App.DataVersion + 1))
+        Assert.Equal({CStr(Lng("ERR00011"))}, Upgrade())
+        Assert.Equal("Koláč", SelectSQL("SELECT rName FROM Recipe WHERE rID = 'R1'"))
+    End Sub
+
+    ''' <summary>As PripojeniTabulky: update mode, then MojeTrida.ZahajeniUpdate on its own thread; returns the message titles.</summary>
+    Private Function Upgrade() As String()
         Dim mTitles As List(Of String) = Nothing, mError As Exception = Nothing
         RezimKucharky = 1
         Try
@@ -91,15 +107,8 @@ Public Class UpgradeTests
             RezimKucharky = 0
         End Try
         Assert.Null(mError)
-
-        Assert.Equal({CStr(Lng("DAT00008")), CStr(Lng("ERR00028"))}, mTitles.ToArray())
-        Assert.Single(Directory.GetFiles(Main.App.Path & "\Backup", "*.dnk"))
-        Assert.Equal("19", SelectSQL("SELECT ValueN FROM Settings WHERE NameN = 'eDataVersion'"))
-        Assert.Equal("Koláč", SelectSQL("SELECT rName FROM Recipe WHERE rID = 'R1'"))
-        Assert.Equal("R1", SelectSQL("SELECT rParentID FROM Callendar WHERE rID = 1"))
-        Assert.Equal("Nákup", SelectSQL("SELECT rName FROM ShoppingList WHERE rID = 1"))
-        Assert.Equal("1", GetINIFile(Main.App.Path & "\eKucharka.ini", "databaseupdate", ""))
-    End Sub
+        Return mTitles.ToArray()
+    End Function
 
     <Fact>
     Public Sub ExecuteSQLFromFile_PoPotvrzeniProvedeRadkyASmazeSoubor()
