@@ -94,7 +94,7 @@ Public Class FCallendar
         If mDate(0) <> "1.1.0001 0:00:00" Then
             MonthCalendar1.BoldedDates = mDate
         Else
-            MonthCalendar1.BoldedDates = Nothing
+            MonthCalendar1.BoldedDates = New Date() {}
         End If
     End Sub
 
