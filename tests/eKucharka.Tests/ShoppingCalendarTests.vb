@@ -208,6 +208,15 @@ Public Class ShoppingCalendarTests
         Assert.Equal({mDay.AddDays(1)}, c.MonthCalendar1.BoldedDates)
         c.RefreshDayMenu(mDay.AddDays(1))
         Assert.Equal({"Palačinky"}, c.List_Vecere.Items.Cast(Of String).ToArray())
+
+        ' Removed on the week tab, the dinner is left out of the week printed next.
+        c.Show()
+        c.TabControl1.SelectedIndex = 1
+        c.List_Ut.SelectedIndex = 0
+        RaiseClick(c.Button4)
+        RaiseClick(c.Button_PrintWeek)
+        c.Close()
+        Assert.DoesNotContain("Palačinky", PreviewHtml(5))
     End Sub
 
     <Fact>
