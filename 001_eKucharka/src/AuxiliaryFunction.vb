@@ -213,27 +213,27 @@ Module AuxiliaryFunction
         Dim myReader As OleDb.OleDbDataReader
 
         Try
-        myReader = myOleDbCommand.ExecuteReader()
+            myReader = myOleDbCommand.ExecuteReader()
 
-        Dim mSizeI As Integer = -1
-        Dim mI As Integer
-        Dim mResultArray(,) As String
+            Dim mSizeI As Integer = -1
+            Dim mI As Integer
+            Dim mResultArray(,) As String
 
-        ' Rows are the second index because ReDim Preserve can only resize the last dimension.
-        ' Example: 3 columns and 2 rows give bounds (2, 1). With no rows one row slot remains,
-        ' holding Nothing.
-        ReDim mResultArray(myReader.FieldCount - 1, 0)
+            ' Rows are the second index because ReDim Preserve can only resize the last dimension.
+            ' Example: 3 columns and 2 rows give bounds (2, 1). With no rows one row slot remains,
+            ' holding Nothing.
+            ReDim mResultArray(myReader.FieldCount - 1, 0)
 
-        'Naplnni pole daty
-        While myReader.Read
-            mSizeI += 1
-            ReDim Preserve mResultArray(myReader.FieldCount - 1, mSizeI)
-            For mI = 0 To myReader.FieldCount - 1
-                mResultArray(mI, mSizeI) = myReader.Item(mI).ToString()
-            Next
-        End While
+            'Naplnni pole daty
+            While myReader.Read
+                mSizeI += 1
+                ReDim Preserve mResultArray(myReader.FieldCount - 1, mSizeI)
+                For mI = 0 To myReader.FieldCount - 1
+                    mResultArray(mI, mSizeI) = myReader.Item(mI).ToString()
+                Next
+            End While
 
-        SelectSQLArrayExpanded_Access = mResultArray
+            SelectSQLArrayExpanded_Access = mResultArray
         Finally
             If myReader IsNot Nothing Then myReader.Close()
             myConnection.Close()

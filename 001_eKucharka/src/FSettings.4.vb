@@ -128,14 +128,14 @@ Partial Public Class FSettings
                         ' replaced. An open connection could keep the file in use and make the
                         ' delete fail.
                         CloseSQLConnection()
-                        Dim dbFile As String = App.Path & "\data.dnk"
-                        If App.EKAdmin = True Then dbFile = App.Path & "\NK_data.dnk"
-                        If File.Exists(dbFile) Then
-                            File.Delete(dbFile)
+                        Dim mDbFile As String = App.Path & "\data.dnk"
+                        If App.EKAdmin = True Then mDbFile = App.Path & "\NK_data.dnk"
+                        If File.Exists(mDbFile) Then
+                            File.Delete(mDbFile)
                         End If
                         ' File.Copy is called without overwrite, so the existing database file must be
                         ' deleted first or the copy throws.
-                        File.Copy(OpenFileDialog.FileName, dbFile)
+                        File.Copy(OpenFileDialog.FileName, mDbFile)
                         ' The INI flag is written before Restart, so the restarted instance sees
                         ' it when it starts.
                         SetINIFile(App.Path & "\eKucharka.ini", "databaseupdate", "1")

@@ -43,14 +43,14 @@ Module Firebird
                 sb.ServerType = ServerType
                 sb.Dialect = 3
                 myDataSet.Locale = Globalization.CultureInfo.InvariantCulture
-                Dim newTarget As Boolean = myConnection.ConnectionString <> sb.ToString
+                Dim myNewTarget As Boolean = myConnection.ConnectionString <> sb.ToString
                 myConnection.ConnectionString = sb.ToString
                 If sb IsNot Nothing Then sb = Nothing
 
                 myConnection.Open()
                 ' Runs only when the connection was just opened with different settings, so all
                 ' tables are dropped and table indexes start again from 0.
-                If newTarget Then myDataSet.Reset()
+                If myNewTarget Then myDataSet.Reset()
             End If
             Return (True)
 
