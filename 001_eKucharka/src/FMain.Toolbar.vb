@@ -146,7 +146,7 @@ Partial Public Class FMain
 
     End Sub
 
-    Private Sub FFTools_Navigating_____(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles FFTools.Navigating
+    Private Sub FFTools_Navigating(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles FFTools.Navigating
 
         ' 14 is the length of "ekucharkasite:". Any link with that scheme is cancelled and treated
         ' as a command for the tools page instead of a navigation.
