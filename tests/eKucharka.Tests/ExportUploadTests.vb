@@ -101,13 +101,24 @@ Public Class ExportUploadTests
         Assert.Equal("Recept 1, Recept 2", ImportIntoNewApp(mUploaded(0)))
     End Sub
 
-    ''' <summary>Spustí FMainWorker jako FMain_Load a počká na jeho konec (online kontroly FTUpdate se nespouštějí).</summary>
+    ''' <summary>
+    ''' Spustí FMainWorker jako FMain_Load a počká na jeho konec (online kontroly FTUpdate se nespouštějí).
+    ''' Konec hlásí worker přes synchronizační kontext vlákna. WindowsFormsSynchronizationContext v Monu
+    ''' posílá do vlákna, které ho vytvořilo první, a to nemusí být vlákno tohoto testu (xunit jich
+    ''' střídá víc); prostý kontext ohlásí konec z fondu vláken.
+    ''' </summary>
     Private Sub RunStartWorker(ByVal f As FMain)
-        f.FMainWorker.RunWorkerAsync()
-        Dim mLimit = Now.AddSeconds(90)
-        Do While f.FMainWorker.IsBusy And Now < mLimit
-            Application.DoEvents()
-        Loop
+        Dim mContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New Threading.SynchronizationContext())
+        Try
+            f.FMainWorker.RunWorkerAsync()
+            Dim mLimit = Now.AddSeconds(90)
+            Do While f.FMainWorker.IsBusy And Now < mLimit
+                Application.DoEvents()
+            Loop
+        Finally
+            Threading.SynchronizationContext.SetSynchronizationContext(mContext)
+        End Try
         Assert.False(f.FMainWorker.IsBusy)
         f.FTUpdate.Stop()
     End Sub
