@@ -141,7 +141,8 @@ Partial Module Functions
             End If
 
             m_SmtpClient.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
-            m_SmtpClient.EnableSsl = False
+            ' Credentials are sent only over an encrypted connection (STARTTLS).
+            m_SmtpClient.EnableSsl = Main.App.SMTPAuthorization
 
             Try
                 m_SmtpClient.Send(m_Message)

@@ -307,10 +307,26 @@ Public Class SettingsTests
         Assert.Contains(mReceived, Function(l) l.StartsWith("RCPT TO:<kucharka@example.test>"))
         Assert.Contains(".", mReceived)
         Assert.Equal({"MessageBoxForm"}, mSeen.ToArray())
+
+        ' With authorization the name and password go only over TLS, which this server does not offer.
+        mReceived.Clear()
+        mListener = New TcpListener(IPAddress.Loopback, 0)
+        mListener.Start()
+        mServer = Task.Run(Sub() SmtpReceive(mListener, mReceived))
+        f2.Text_SMTPPort.Value = CType(mListener.LocalEndpoint, IPEndPoint).Port
+        f2.FCSMTPAutor.Checked = True
+        f2.Text_UserName.Text = "kuchar"
+        f2.Text_Password.Text = "tajne"
+        Raise(f2.Button9, "OnClick", EventArgs.Empty)
+        ' The client hangs up after EHLO, so the receiver's reply may fail; only its end is awaited.
+        Assert.True(CType(mServer, IAsyncResult).AsyncWaitHandle.WaitOne(10000))
+        mListener.Stop()
+        Assert.Contains(mReceived, Function(l) l.StartsWith("EHLO"))
+        Assert.DoesNotContain(mReceived, Function(l) l.StartsWith("AUTH"))
         f2.Close()
     End Sub
 
-    ''' <summary>A minimal SMTP receiver: one connection, every command accepted, lines kept.</summary>
+    ''' <summary>A minimal SMTP receiver: one connection, every command accepted, AUTH offered, lines kept.</summary>
     Private Sub SmtpReceive(ByVal mListener As TcpListener, ByVal mReceived As List(Of String))
         Using mClient = mListener.AcceptTcpClient(), mStream = mClient.GetStream(), r As New StreamReader(mStream), w As New StreamWriter(mStream)
             w.NewLine = vbCrLf : w.AutoFlush = True
@@ -318,6 +334,7 @@ Public Class SettingsTests
             Dim mLine = r.ReadLine()
             Do While mLine IsNot Nothing
                 SyncLock mReceived : mReceived.Add(mLine) : End SyncLock
+                If mLine.StartsWith("EHLO") Then w.WriteLine("250-AUTH LOGIN")
                 If mLine.StartsWith("QUIT") Then w.WriteLine("221 bye") : Exit Do
                 If mLine.StartsWith("DATA") Then
                     w.WriteLine("354 go ahead")
