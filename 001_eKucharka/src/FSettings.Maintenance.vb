@@ -42,13 +42,13 @@ Partial Public Class FSettings
                 InfoRepainted(vQl)
             Next
             'Recepies AUTHOR
+            mNonPictureRecipiesIDRecepisAuthor = SelectSQLArrayExpanded("SELECT rID, rPictureAuthor FROM Recipe WHERE not rPictureAuthor IS NULL")
             With FInfo
                 .FProgress.Value = 0
                 .FProgress.Maximum = UBound(mNonPictureRecipiesIDRecepisAuthor, 2)
                 .FInfoText.Text = Lng("SET00066") & " - " & LCase(Lng("SET00068")) & "..."
             End With
             FInfo.Refresh()
-            mNonPictureRecipiesIDRecepisAuthor = SelectSQLArrayExpanded("SELECT rID, rPictureAuthor FROM Recipe WHERE not rPictureAuthor IS NULL")
 
             For vQl = 0 To UBound(mNonPictureRecipiesIDRecepisAuthor, 2)
                 If mNonPictureRecipiesIDRecepisAuthor(0, vQl) <> "" Then
@@ -61,13 +61,13 @@ Partial Public Class FSettings
                 InfoRepainted(vQl)
             Next
             'Ingredients
+            mNonPictureRecipiesIDRecepisAuthor = SelectSQLArrayExpanded("SELECT rID, rPicture FROM Ingredients WHERE not rPicture IS NULL")
             With FInfo
                 .FProgress.Value = 0
                 .FProgress.Maximum = UBound(mNonPictureRecipiesIDRecepisAuthor, 2)
                 .FInfoText.Text = Lng("SET00066") & " - " & LCase(Lng("SET00069")) & "..."
             End With
             FInfo.Refresh()
-            mNonPictureRecipiesIDRecepisAuthor = SelectSQLArrayExpanded("SELECT rID, rPicture FROM Ingredients WHERE not rPicture IS NULL")
 
             For vQl = 0 To UBound(mNonPictureRecipiesIDRecepisAuthor, 2)
                 If mNonPictureRecipiesIDRecepisAuthor(0, vQl) <> "" Then
@@ -301,9 +301,9 @@ Partial Public Class FSettings
 
         mIDs = RemoveLastSeparator(mIDs, ",")
 
-        ' The grid is limited to recipes whose procedure is shared within a duplicated name and
-        ' procedure group among the collected IDs.
-        LoadMainGrid("A.rName ASC", "", "(A.rprocedure in (SELECT A2.rprocedure FROM recipe A2 WHERE A2.rID in (" & mIDs & ") group by A2.rname, A2.rprocedure HAVING count(A2.rid) > 1))", "", "", FMain.FGrid, FMain.FTInfo2)
+        ' The grid is limited to recipes whose procedure is shared by another recipe of the same
+        ' name among the collected IDs.
+        LoadMainGrid("A.rName ASC", "", "(A.rprocedure in (SELECT A2.rprocedure FROM recipe A2 WHERE A2.rname = A.rname AND A2.rID in (" & mIDs & ") group by A2.rname, A2.rprocedure HAVING count(A2.rid) > 1))", "", "", FMain.FGrid, FMain.FTInfo2)
 
         FInfo.Hide()
         ' The settings form is hidden so the main grid shows the result.
@@ -316,7 +316,7 @@ Partial Public Class FSettings
     ''' </summary>
     Private Sub LinkLabel10_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel10.LinkClicked
         Dim mWrkTmp As Long = 0
-        ' Any exception ends the run without the completion message.
+        ' An exception ends the run with its message instead of the completion message.
         Try
             Dim mResults(,) As String
             Dim mLanguage As String
@@ -351,7 +351,9 @@ Partial Public Class FSettings
             Next
             FInfo.Hide()
             MsgBox(Lng("SET00072") & ".", MsgBoxStyle.Information, Lng("ERR00015"))
-        Catch
+        Catch ex As Exception
+            FInfo.Hide()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Lng("ERR00011"))
         End Try
     End Sub
 

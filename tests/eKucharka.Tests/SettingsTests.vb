@@ -221,8 +221,9 @@ Public Class SettingsTests
         Sql("INSERT INTO Callendar (rID, rParentID, rDate) VALUES (1, 'R1', @p0)", eDateToInteger(Now) - 10)
         Sql("INSERT INTO Callendar (rID, rParentID, rDate) VALUES (2, 'R1', @p0)", eDateToInteger(Now))
         Sql("INSERT INTO DownloadedPacks (rName, rDate) VALUES (@p0, @p1)", "balicek.ecf", "01.01.2020")
-        For Each mRecipe In {"R1", "R2", "R3"}
-            Sql("INSERT INTO Recipe (rID, rName, rProcedure) VALUES (@p0, @p1, @p2)", mRecipe, If(mRecipe = "R3", "Guláš", "Bramboračka"), If(mRecipe = "R3", "Dusit.", "Uvařit."))
+        ' R4 has a name of its own and the procedure of R1 and R2. Every recipe names a missing author picture.
+        For Each mRecipe In {"R1", "R2", "R3", "R4"}
+            Sql("INSERT INTO Recipe (rID, rName, rProcedure, rPictureAuthor) VALUES (@p0, @p1, @p2, 'chybi.jpg')", mRecipe, {"Bramboračka", "Bramboračka", "Guláš", "Kulajda"}(CInt(mRecipe.Substring(1)) - 1), If(mRecipe = "R3", "Dusit.", "Uvařit."))
         Next
         Dim mSeen = OnDialogs()
         ClickLink(f.LinkLabel5)
@@ -234,7 +235,7 @@ Public Class SettingsTests
         App.OnlineRunning = True
         ClickLink(f.LinkLabel10)
         App.OnlineRunning = False
-        Assert.Equal("3", SelectSQL("SELECT count(*) FROM Recipe WHERE rLanguage IS NULL"))
+        Assert.Equal("4", SelectSQL("SELECT count(*) FROM Recipe WHERE rLanguage IS NULL"))
         Assert.Equal(3, mSeen.Count)
 
         ' The recipes of the same name and procedure fill the main window's list.
@@ -255,6 +256,15 @@ Public Class SettingsTests
         Using mImage = Drawing.Image.FromFile(mPicture)
             Assert.Equal(New Drawing.Size(350, 262), mImage.Size)
         End Using
+
+        ' Names of missing pictures are cleared: more author pictures than main ones, more ingredient pictures than author ones.
+        For i = 1 To 5
+            Sql("INSERT INTO Ingredients (rID, rRecipe_ID, rList, rCaption, rPicture) VALUES (@p0, 'R1', @p1, 'sůl', 'chybi.jpg')", "I" & i, i)
+        Next
+        Directory.CreateDirectory(Path.Combine(App.Path, "Pictures", "Author"))
+        Directory.CreateDirectory(Path.Combine(App.Path, "Pictures", "Ingredient"))
+        ClickLink(f.LinkLabel7)
+        Assert.Equal({"0", "0"}, {SelectSQL("SELECT count(*) FROM Recipe WHERE rPictureAuthor IS NOT NULL"), SelectSQL("SELECT count(*) FROM Ingredients WHERE rPicture IS NOT NULL")})
         f.Close()
     End Sub
 
