@@ -67,9 +67,9 @@ Module Functions
 
         If Left(mID2, 1) <> "[" Then mID2 = "[" & mID2
 
-        If Right(mID2, (Len(mID2) - 1)) <> "]" Then mID2 = mID2 & "]"
+        If Right(mID2, 1) <> "]" Then mID2 = mID2 & "]"
 
-        mID = UCase(mID2)
+        mID2 = UCase(mID2)
 
         ' Row 0 of LngTmp holds keys and row 1 the matching texts. An unknown key leaves the
         ' result "".
@@ -102,7 +102,7 @@ Err1:
         Try
             If Left(mID2, 1) <> "[" Then mID2 = "[" & mID2
 
-            If Right(mID2, (Len(mID2) - 1)) <> "]" Then mID2 = mID2 & "]"
+            If Right(mID2, 1) <> "]" Then mID2 = mID2 & "]"
 
             mID2 = UCase(mID2)
 
@@ -140,7 +140,7 @@ Err1:
         Try
             If Left(mID2, 1) <> "[" Then mID2 = "[" & mID2
 
-            If Right(mID2, (Len(mID2) - 1)) <> "]" Then mID2 = mID2 & "]"
+            If Right(mID2, 1) <> "]" Then mID2 = mID2 & "]"
 
             mID2 = UCase(mID2)
 

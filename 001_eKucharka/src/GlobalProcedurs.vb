@@ -217,7 +217,7 @@ Module GlobalProcedurs
         Catch
             mCloseSplash()
             App.Language = "czech"
-            InitializeLanguage(App.Language)
+            If mLanguage <> App.Language Then InitializeLanguage(App.Language)
             ShowError("Chyba při načítání lokalizace progarmu. Program bude lokalizován do českého jazyka." & vbCrLf & "Proveďte zvolení jazykového nastavení.", "ERGP00010", Err.Description, CStr(Err.LastDllError), CStr(Err.Number))
             Err.Clear()
             SetINIFile(App.Path & "\eKucharka.ini", "language", "czech")

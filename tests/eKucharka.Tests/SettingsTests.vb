@@ -271,7 +271,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub Lokalizace_UlozenySouborNacteInitializeLanguage()
         Dim f = NewSettings()
-        OnDialogs(New Dictionary(Of String, Action(Of Form)) From {{"FLocalizeApp", Sub(d)
+        Dim mSeen = OnDialogs(New Dictionary(Of String, Action(Of Form)) From {{"FLocalizeApp", Sub(d)
                                                                                         With DirectCast(d, FLocalizeApp)
                                                                                             .Combo_Language.Text = "slovak"
                                                                                             .Text_Name.Text = "Slovenčina"
@@ -287,8 +287,19 @@ Public Class SettingsTests
         InitializeLanguage("slovak", 1)
         Assert.Equal("Aktivácia", Lng2("ACT00001"))
         Assert.Equal(Lng("ACT00002"), Lng2("ACT00002"))
+        ' A key is found in any case and with its brackets.
+        Assert.Equal({"Aktivácia", "Aktivácia"}, {Lng2("[ACT00001]"), Lng2("act00001")})
+        Assert.Equal({Lng("ACT00002"), Lng("ACT00002")}, {Lng("[ACT00002]"), Lng("act00002")})
+        Assert.NotEqual("", Lng("ACT00002"))
         ' The settings window lists the new language.
         Assert.Contains("slovak", f.Combo_Language.Items.Cast(Of String))
+
+        ' A missing language file, with the Czech fallback missing too, ends in error messages.
+        File.Delete(App.Path & "/Language/czech.lng")
+        Dim mShown = mSeen.Count
+        InitializeLanguage("neni", 0)
+        Assert.Equal("czech", App.Language)
+        Assert.True(mSeen.Count > mShown)
         f.Close()
     End Sub
 
