@@ -67,6 +67,7 @@ Public Class FShoppingList
             If MsgBox(Lng("SHL00017") & "!" & vbNewLine & vbNewLine & Lng("SHL00018") & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Lng("SHL00001")) <> MsgBoxResult.Yes Then Exit Sub
             Call ExecuteSQL("DELETE FROM ShoppingListRows A WHERE A.rParent_ID in (SELECT B.rID FROM ShoppingList B WHERE B.rName = " & SaveField(mName, 0) & ")", "")
             Call ExecuteSQL("DELETE FROM ShoppingList WHERE rName = " & SaveField(mName, 0), "")
+            Me.Text_name.Items.Remove(mName)
         End If
 
         ' The next ID is Max(rID) + 1. An empty table returns "", read as 0, so the first ID is 1.

@@ -144,6 +144,19 @@ Public Class ShoppingCalendarTests
         s.FGridIngredients.EndEdit()
         s.Close()
         Assert.Equal({"Sobota 2|chléb", "Sobota 2|máslo", "Sobota|chléb"}, SelectSQLArray("SELECT L.rName || '|' || R.rCaption FROM ShoppingListRows R JOIN ShoppingList L ON L.rID = R.rParent_ID ORDER BY 1"))
+
+        ' A new list under the shown list's name, overwrite confirmed: the name is listed once and its rows are gone.
+        s = New FShoppingList
+        s.Show()
+        s.Text_name.Text = "Sobota 2"
+        mActions("Form") = Sub(f)
+                               f.Controls.OfType(Of TextBox).First().Text = "Sobota 2"
+                               f.AcceptButton.PerformClick()
+                           End Sub
+        RaiseClick(s.menu_new)
+        Assert.Equal({"Sobota", "Sobota 2"}, s.Text_name.Items.Cast(Of String).ToArray())
+        Assert.Equal("", String.Concat(s.FGridIngredients.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(5).Value))))
+        s.Close()
     End Sub
 
     <Fact>
