@@ -501,7 +501,9 @@ Module GlobalProcedurs
                     If mGrid.Rows.Count > 0 Then mGrid.Rows.RemoveAt(mGrid.Rows.Count - 1)
                 End With
                 NoAutoChange = False
-            Catch
+            Catch ex As Exception
+                NoAutoChange = False
+                MsgBox(ex.Message, MsgBoxStyle.Critical, Lng("ERR00011"))
             End Try
             SQLStr = Nothing
             aColumn = Nothing

@@ -118,6 +118,16 @@ Public Class ListTests
         For Each k In mExpected.Keys
             Assert.Equal(k & ": " & mExpected(k), k & ": " & Node(f, k))
         Next
+
+        ' A recipe with no category stops the list with a message, and the flag that holds back the grid's events is cleared.
+        Insert("Recipe", "rID, rName, rCategory_ID", "R6", "Bez kategorie", Nothing)
+        Dim mTitle As String = Nothing
+        WithDialog(Sub() Node(f, "Category0"), Sub(d)
+                                                    mTitle = d.Text
+                                                    d.Close()
+                                                End Sub)
+        Assert.Equal(CStr(Lng("ERR00011")), mTitle)
+        Assert.False(Main.NoAutoChange)
     End Sub
 
     <Fact>
