@@ -860,7 +860,7 @@ Module GlobalProcedurs
         Dim mSQLString As String
         Dim mSQLDatabase As String
         Dim mCurrentFile As String = ""
-        Dim mNoteBook As String = ""
+        Dim mNoteBook As String = App.Path & "\Temp\Tmp1\"
         Dim aIds() As String
         Dim aMainId(,), aCategoryIds(,) As String
         Dim mCounter2, mTmp, mFileCounter As Long
@@ -955,14 +955,14 @@ Module GlobalProcedurs
                 'Kopija obrázku a výtěžku
                 If CashRecipeHtml.Picture <> "" And mPicturePath <> "" Then
                     If Not Directory.Exists(mNoteBook) Then MkDir(mNoteBook)
-                    If Not Directory.Exists(mNoteBook & "" & App.PicturesPath & "\") Then MkDir(mNoteBook & "" & App.PicturesPath & "\")
+                    If Not Directory.Exists(mNoteBook & "\" & App.PicturesPath & "\") Then MkDir(mNoteBook & "\" & App.PicturesPath & "\")
                     If File.Exists(App.Path & "\" & App.PicturesPath & "\Main\" & CashRecipeHtml.Picture) Then
                         FileCopy(App.Path & "\" & App.PicturesPath & "\Main\" & CashRecipeHtml.Picture, mNoteBook & "\" & App.PicturesPath & "\" & CashRecipeHtml.Picture)
                     End If
                 End If
                 If CashRecipeHtml.PictureAuthor <> "" And mPicturePath <> "" Then
                     If Not Directory.Exists(mNoteBook) Then MkDir(mNoteBook)
-                    If Not Directory.Exists(mNoteBook & "" & App.PicturesPath & "\") Then MkDir(mNoteBook & "" & App.PicturesPath & "\")
+                    If Not Directory.Exists(mNoteBook & "\" & App.PicturesPath & "\") Then MkDir(mNoteBook & "\" & App.PicturesPath & "\")
                     If File.Exists(App.Path & "\" & App.PicturesPath & "\Author\" & CashRecipeHtml.PictureAuthor) Then
                         FileCopy(App.Path & "\" & App.PicturesPath & "\Author\" & CashRecipeHtml.PictureAuthor, mNoteBook & "\" & App.PicturesPath & "\" & CashRecipeHtml.PictureAuthor)
                     End If

@@ -43,10 +43,15 @@ Public Class AdminTests
         ' Webové kategorie správce mají rID od 90.
         AuxiliaryFunction.ExecuteSQL("INSERT INTO Category (rID, rCategory, rParent_ID, rPositions) VALUES (90, 'CAT00001', 0, 2)")
         AuxiliaryFunction.ExecuteSQL("UPDATE Recipe SET rAdminSending = 1, rCategory_ID = 90")
+        ' Šablona na více řádků s cestou k obrázkům: obrázek receptu se zkopíruje vedle souborů.
+        File.AppendAllText(mDir & "/Templates/Export/NKucharka-obsahAllName.txt.cfg", vbCrLf & "Picturepath=Pictures" & vbCrLf)
+        File.WriteAllText(mDir & "/Pictures/Main/T1.jpg", "obrázek")
+        AuxiliaryFunction.ExecuteSQL("UPDATE Recipe SET rPicture = 'T1.jpg' WHERE rID = 'T1'")
         Dim f As New FMain
         GetType(Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Button2, {EventArgs.Empty})
         Assert.Equal({"recipe_n_90_0.txt", "recipe_r_90_0.txt", "recipeexport_0.txt"}, Directory.GetFiles(mDir & "/Temp/Tmp1").Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s).ToArray())
         Assert.Equal("T1" & vbTab & "Recept 1" & vbCrLf & "T2" & vbTab & "Recept 2", File.ReadAllText(mDir & "/Temp/Tmp1/recipe_n_90_0.txt"))
+        Assert.True(File.Exists(mDir & "/Temp/Tmp1/Pictures/T1.jpg"))
     End Sub
 
 End Class
