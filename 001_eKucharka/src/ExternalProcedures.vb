@@ -84,6 +84,7 @@ ErrHandler:
         If Dir(strOutput, vbNormal) <> "" Then
             FileCopy(strOutput, FileOrgin)
             Kill(strOutput)
+            mFileEncodeAndDecode = True
         Else
             Return False
         End If
@@ -92,7 +93,7 @@ LWorm:
 
         If Err.Number <> 0 Then
             FileClose(1, 2)
-            mFileEncodeAndDecode = True
+            mFileEncodeAndDecode = False
             Err.Clear()
         End If
 

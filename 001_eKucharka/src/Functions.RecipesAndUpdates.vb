@@ -63,8 +63,8 @@ Partial Module Functions
     Public Function GetCfgTemplate(ByVal mCFGFile As String) As Main.CFGExport
         Dim STemp As String
 
-        If Dir(mCFGFile & ".ini") <> "" Then
-            STemp = GetINIFile(mCFGFile & ".ini", "MultipleRow", "")
+        If Dir(mCFGFile & ".cfg") <> "" Then
+            STemp = GetINIFile(mCFGFile & ".cfg", "MultipleRow", "")
             ' Only the exact value "1" gives True. Any other value, including a missing key, gives
             ' False.
             If STemp = "1" Then
@@ -103,7 +103,7 @@ Partial Module Functions
             End If
 
         Else
-            ' Without the .ini file only Name and Extension are set, and every flag keeps its
+            ' Without the .cfg file only Name and Extension are set, and every flag keeps its
             ' default False.
             GetCfgTemplate.Name = ""
             GetCfgTemplate.Extension = ""

@@ -213,17 +213,20 @@ Err1:
     Public Function ReplacedString(ByVal mString As String, ByVal mOldChar As String, ByVal mNewChar As String) As String
 
         Dim mPos As Double
+        Dim mStart As Double
         Dim mText As String
 
         mText = mString
 
-        ' The search restarts from position 1 after every replacement and is case-sensitive, e.g.
-        ' "a,b,c" with "," and ";" takes two passes to give "a;b;c".
-        Do While InStr(1, mText, mOldChar, vbBinaryCompare)
+        ' The search goes on after each inserted replacement and is case-sensitive, e.g. "a,b,c"
+        ' with "," and ";" takes two passes to give "a;b;c". An empty search text replaces nothing.
+        mStart = 1
+        Do While mOldChar <> "" AndAlso InStr(mStart, mText, mOldChar, vbBinaryCompare)
 
-            mPos = InStr(1, mText, mOldChar, vbBinaryCompare)
+            mPos = InStr(mStart, mText, mOldChar, vbBinaryCompare)
 
             mText = Left(mText, mPos - 1) & mNewChar & Right(mText, Len(mText) - (mPos + (Len(mOldChar) - 1)))
+            mStart = mPos + Len(mNewChar)
 
         Loop
 
@@ -266,7 +269,7 @@ Err1:
 
         Else
 
-            EKConversionDate = Right(DateText, 2) & "." & Mid(DateText, 3, 2) & "." & Left(DateText, 4)
+            EKConversionDate = Right(DateText, 2) & "." & Mid(DateText, 5, 2) & "." & Left(DateText, 4)
 
         End If
 
