@@ -90,7 +90,7 @@ Partial Public Class FEditRecipe
 
         ' The row count is read after saving, so a row just appended for the last step lets the
         ' selection move onto it.
-        If FGridProcedures.Rows.Count > (mIndex + 1) Then
+        If mIndex > -1 And FGridProcedures.Rows.Count > (mIndex + 1) Then
             FGridProcedures.Rows(mIndex).Selected = False
             FGridProcedures(2, mIndex + 1).Selected = True
         End If
@@ -377,8 +377,9 @@ Partial Public Class FEditRecipe
             CashRecipe.WWW = Me.FTWww.Text
             If CashRecipe.IsOnlineRecipe Then CashRecipe.Procedure = "" Else CashRecipe.Procedure = Me.FTextProcedures.Text
 
-            ' The ingredient list is rebuilt from the grid. An online recipe keeps a single empty
-            ' element.
+            ' The ingredient list is rebuilt from the grid, each kept row compared with the cached
+            ' row at its position. An online recipe keeps a single empty element.
+            Dim mOldIngredients() As Ingredients = CashRecipe.Ingredients_
             ReDim CashRecipe.Ingredients_(0)
             If CashRecipe.IsOnlineRecipe = False Then
                 nJ = 0 : mTestSearchText = ""
@@ -388,6 +389,7 @@ Partial Public Class FEditRecipe
                     ' rows without gaps.
                     If FGridIngredients(2, nI).Value <> "" Or FGridIngredients(3, nI).Value <> "" Or FGridIngredients(4, nI).Value <> "" Or FGridIngredients(6, nI).Value <> "" Then
                         ReDim Preserve CashRecipe.Ingredients_(nJ)
+                        If mOldIngredients IsNot Nothing AndAlso nJ <= UBound(mOldIngredients) Then CashRecipe.Ingredients_(nJ) = mOldIngredients(nJ)
                         CashRecipe.Ingredients_(nJ).id = Me.FGridIngredients(0, nI).Value
                         If CashRecipe.Ingredients_(nJ).IsTitle <> Me.FGridIngredients(1, nI).Value Then xIsChange = True
                         CashRecipe.Ingredients_(nJ).IsTitle = Me.FGridIngredients(1, nI).Value
@@ -408,6 +410,8 @@ Partial Public Class FEditRecipe
                         nJ = nJ + 1
                     End If
                 Next
+                ' A cached row left over, unless it is the single empty element, is a change too.
+                If mOldIngredients IsNot Nothing AndAlso nJ <= UBound(mOldIngredients) AndAlso (mOldIngredients(nJ).Quantity & mOldIngredients(nJ).Unit & mOldIngredients(nJ).Text & mOldIngredients(nJ).Picture) <> "" Then xIsChange = True
             End If
             If CashRecipe.IsOnlineRecipe = False Then CashRecipe.SearchText = Trim(mTestSearchText)
 
