@@ -36,7 +36,7 @@ Module UpdateDatabase
             ' Row 0 holds the new table name. Row 1 holds an optional key column: before each
             ' insert, rows with the same key are deleted so that copied values replace the
             ' template's defaults.
-            ReDim mTabel(1, 11)
+            ReDim mTabel(1, 12)
             mTabel(0, 0) = "DownloadedPacks" : mTabel(1, 0) = ""
             mTabel(0, 1) = "Settings" : mTabel(1, 1) = "NameN"
             mTabel(0, 2) = "SettingsExtended" : mTabel(1, 2) = "NameN"
@@ -49,15 +49,17 @@ Module UpdateDatabase
             mTabel(0, 9) = "Activation" : mTabel(1, 9) = ""
             mTabel(0, 10) = "ShoppingList" : mTabel(1, 10) = ""
             mTabel(0, 11) = "ShoppingListRows" : mTabel(1, 11) = ""
+            mTabel(0, 12) = "Conversion" : mTabel(1, 12) = ""
             ' Holds old table names by the same index as mTabel. An empty entry means there is no
             ' old counterpart, so UpdateDB_Access_Older skips that table.
-            ReDim mOldTabel(11)
+            ReDim mOldTabel(12)
             mOldTabel(0) = "NetRecept" : mOldTabel(1) = ""
             mOldTabel(2) = "" : mOldTabel(3) = "UzivPolozky"
             mOldTabel(4) = "Web" : mOldTabel(5) = ""
             mOldTabel(6) = "" : mOldTabel(7) = ""
             mOldTabel(8) = "" : mOldTabel(9) = ""
             mOldTabel(10) = "" : mOldTabel(11) = ""
+            mOldTabel(12) = "Konverze"
             mVersion = 0
             .FInfoText.Text = Lng("DAT00023") & "..."
             .Refresh()
