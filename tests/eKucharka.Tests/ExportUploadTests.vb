@@ -110,10 +110,13 @@ Public Class ExportUploadTests
     Private Sub RunStartWorker(ByVal f As FMain)
         Dim mContext = Threading.SynchronizationContext.Current
         Threading.SynchronizationContext.SetSynchronizationContext(New Threading.SynchronizationContext())
+        ' Runs after the window's own RunWorkerCompleted handler, which starts FTUpdate on the pool thread.
+        Dim mDone As New Threading.ManualResetEvent(False)
+        AddHandler f.FMainWorker.RunWorkerCompleted, Sub() mDone.Set()
         Try
             f.FMainWorker.RunWorkerAsync()
             Dim mLimit = Now.AddSeconds(90)
-            Do While f.FMainWorker.IsBusy And Now < mLimit
+            Do While Not mDone.WaitOne(0) And Now < mLimit
                 Application.DoEvents()
             Loop
         Finally
