@@ -222,8 +222,8 @@ Public Class SettingsTests
         Sql("INSERT INTO Callendar (rID, rParentID, rDate) VALUES (2, 'R1', @p0)", eDateToInteger(Now))
         Sql("INSERT INTO DownloadedPacks (rName, rDate) VALUES (@p0, @p1)", "balicek.ecf", "01.01.2020")
         ' R4 has a name of its own and the procedure of R1 and R2. Every recipe names a missing author picture.
-        For Each mRecipe In {"R1", "R2", "R3", "R4"}
-            Sql("INSERT INTO Recipe (rID, rName, rProcedure, rPictureAuthor) VALUES (@p0, @p1, @p2, 'chybi.jpg')", mRecipe, {"Bramboračka", "Bramboračka", "Guláš", "Kulajda"}(CInt(mRecipe.Substring(1)) - 1), If(mRecipe = "R3", "Dusit.", "Uvařit."))
+        For Each mRecipe In {"R1|Bramboračka|Uvařit.", "R2|Bramboračka|Uvařit.", "R3|Guláš|Dusit.", "R4|Kulajda|Uvařit."}
+            Sql("INSERT INTO Recipe (rID, rName, rProcedure, rPictureAuthor) VALUES (@p0, @p1, @p2, 'chybi.jpg')", mRecipe.Split("|"c))
         Next
         Dim mSeen = OnDialogs()
         ClickLink(f.LinkLabel5)
